@@ -1,0 +1,55 @@
+Partial Class frmPrincipal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Menu1Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu1Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu1Opcion4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu1Opcion5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu1Opcion6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu1Opcion7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu2Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu2Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu2Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu4Opcion0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu4Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu4Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu4Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu4Opcion5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu3Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu3Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu3Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu5Opcion4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion41 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion42 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion43 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu5Opcion5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu5Opcion6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu6Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu6Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu6Opcion3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Menu6Opcion4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu7Opcion1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu7Opcion2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents grpZoom As System.Windows.Forms.GroupBox
+    Friend WithEvents grpHacerDeshacer As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+End Class
