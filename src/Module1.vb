@@ -527,3 +527,23 @@ Structure figura
     Dim radioX As Integer
     Dim radioY As Integer
 End Structure
+' Tipos de figura de un punto (PanelPrincipal(x, y).tipo_figura): los valores son los de los Case
+' numéricos de pinta_PanelPrincipal.
+Public Enum Tipos_figura As Integer
+    sin_fig = 0
+    triangulo_sup_izq = 1
+    palo_vertical_izq = 2
+    triangulo_sup_dcha = 3
+    palo_horizontal_sup = 4
+    triangulo_izq_inf = 5
+    palo_vertical_der = 6
+    triangulo_der_inf = 7
+    cuadrado_relleno = 8
+    x_arriba_derecha = 9
+    x_arriba_izquierda = 10
+    pico_abajo = 11
+    pico_izquierda = 12
+    pico_arriba = 13
+    pico_derecha = 14
+    doble_triangulo_derecha = 19
+End Enum

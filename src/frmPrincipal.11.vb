@@ -1,7 +1,6 @@
 Imports System.Drawing
 Imports System.Drawing.Brush
 Imports System.Drawing.SystemBrushes
-Imports System.Drawing.Pen
 Imports System.Drawing.SystemPens
 Imports System.Drawing.Rectangle
 Imports System.Drawing.Graphics

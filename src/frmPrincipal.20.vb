@@ -37,9 +37,9 @@ Partial Public Class frmPrincipal
                     ' index equals colorABuscar. Every square is rewritten, so highlights from an
                     ' earlier search are cleared.
                     If PanelPrincipal(x, y).cuadroColor.indiceColorFondo = colorABuscar Or PanelPrincipal(x, y).cuadroColor.indiceColorFigura = colorABuscar Then
-                        Me.PanelPrincipal(x, y).destacar = True
+                        PanelPrincipal(x, y).destacar = True
                     Else
-                        Me.PanelPrincipal(x, y).destacar = False
+                        PanelPrincipal(x, y).destacar = False
                     End If
 
                 Next y
@@ -111,9 +111,9 @@ Partial Public Class frmPrincipal
 
 
                     If PanelPrincipal(x, y).cuadroColor.indiceColorFondo = colorABuscar Or PanelPrincipal(x, y).cuadroColor.indiceColorFigura = colorABuscar Then
-                        Me.PanelPrincipal(x, y).destacar = True
+                        PanelPrincipal(x, y).destacar = True
                     Else
-                        Me.PanelPrincipal(x, y).destacar = False
+                        PanelPrincipal(x, y).destacar = False
                     End If
 
                 Next y
@@ -215,9 +215,9 @@ Partial Public Class frmPrincipal
             For x = 1 To numero_cuadrosX
                 For y = 1 To numero_cuadrosY
                     If PanelPrincipal(x, y).cuadroColor.indiceColorFondo = colorABuscar Or PanelPrincipal(x, y).cuadroColor.indiceColorFigura = colorABuscar Then
-                        Me.PanelPrincipal(x, y).destacar = True
+                        PanelPrincipal(x, y).destacar = True
                     Else
-                        Me.PanelPrincipal(x, y).destacar = False
+                        PanelPrincipal(x, y).destacar = False
                     End If
 
                 Next y

@@ -121,11 +121,11 @@ Partial Public Class frmPrincipal
                                 consulta.Parameters.AddWithValue("@ciudad", CiudadRegistro)
                                 consulta.Parameters.AddWithValue("@pais", PaisRegistro)
                                 consulta.Parameters.AddWithValue("@clave", clave)
-                                consulta.Parameters.AddWithValue("@version", versionRALTERIX)
+                                consulta.Parameters.AddWithValue("@version", versionHPS)
                                 consulta.Parameters.AddWithValue("@hdsn", serialHD)
                                 consulta.Parameters.AddWithValue("@nombrePC", My.Computer.Name)
                                 consulta.Parameters.AddWithValue("@idioma", lengua)
-                                consulta.Parameters.AddWithValue("@versionliberada", versionRALTERIX)
+                                consulta.Parameters.AddWithValue("@versionliberada", versionHPS)
                                 result = consulta.ExecuteNonQuery()
 
                                 licencia = serialHD + "FREE"
@@ -186,7 +186,7 @@ Partial Public Class frmPrincipal
 
                                     dse = New DataSet
                                     consulta2 = New MySqlCommand(sql, conexion)
-                                    consulta2.Parameters.AddWithValue("@versionliberada", versionRALTERIX)
+                                    consulta2.Parameters.AddWithValue("@versionliberada", versionHPS)
                                     consulta2.Parameters.AddWithValue("@clave", clave)
                                     dse = New DataSet
 
@@ -201,7 +201,7 @@ Partial Public Class frmPrincipal
 
                                     End Try
 
-                                    actualizaVersion1 = versionRALTERIX
+                                    actualizaVersion1 = versionHPS
 
                                 Else
 
@@ -246,7 +246,7 @@ Partial Public Class frmPrincipal
 
                                 dsv = New DataSet
                                 consulta2 = New MySqlCommand(sql, conexion)
-                                consulta2.Parameters.AddWithValue("@version", versionRALTERIX)
+                                consulta2.Parameters.AddWithValue("@version", versionHPS)
                                 consulta2.Parameters.AddWithValue("@fecha", CStr(Now.Year) + "-" + CStr(Now.Month) + "-" + CStr(Now.Day))
                                 consulta2.Parameters.AddWithValue("@hdsn", serialHD)
                                 consulta2.Parameters.AddWithValue("@nombrePC", My.Computer.Name)
@@ -273,7 +273,7 @@ Partial Public Class frmPrincipal
 
                                 ' en "versionRALTERIX" está en la última installación
 
-                                If actualizaVersion1 > versionRALTERIX Then
+                                If actualizaVersion1 > versionHPS Then
 
                                     parametro1Formulario = 4
                                     parametro2FormularioCadena = actualizaVersion1

@@ -6,7 +6,6 @@ Imports System.Math
 Imports System.Globalization
 
 Imports System.Linq.Enumerable
-Imports System.Windows.Forms.UserControl
 Imports Microsoft.Win32
 Imports System.Management
 Imports Microsoft.VisualBasic.FileIO.FileSystem

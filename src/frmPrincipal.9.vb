@@ -155,10 +155,10 @@ Partial Public Class frmPrincipal
             Dim MenuUnificarColores As New MenuItem(frm0Etiquetas(55))
             Dim MenuDestacarColores As New MenuItem(frm0Etiquetas(133))
 
-            AddHandler MenuSuprimirTodosLosColores.Click, AddressOf Me.MenuSuprimirTodosLosColores_Click
-            AddHandler MenuCargarColoresImagen.Click, AddressOf Me.MenuCargarColoresImagen_Click
-            AddHandler MenuUnificarColores.Click, AddressOf Me.MenuUnificarColores_Click
-            AddHandler MenuDestacarColores.Click, AddressOf Me.MenuDestacarColores_Click
+            AddHandler MenuSuprimirTodosLosColores.Click, AddressOf Me.SustituirColorMuchasCeldas
+            AddHandler MenuCargarColoresImagen.Click, AddressOf Me.PaletaDeColoresDeLaIMAGENCARGADAToolStripMenuItem_Click
+            AddHandler MenuUnificarColores.Click, AddressOf Me.probando
+            AddHandler MenuDestacarColores.Click, AddressOf Me.resaltarPuntosDeUnColor
 
             buttonMenu.MenuItems.Add(MenuSuprimirTodosLosColores)
             buttonMenu.MenuItems.Add(MenuCargarColoresImagen)

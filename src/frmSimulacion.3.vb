@@ -1,4 +1,3 @@
-Imports MySql.Data.MySqlClient
 
 
 Partial Public Class frmSimulacion

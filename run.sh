@@ -1,0 +1,31 @@
+#!/usr/bin/env bash
+# BradaVio: instala lo necesario, compila y ejecuta las pruebas (bash run.sh test) o arranca el
+# programa (bash run.sh start [archivo.hps]). Bajo Linux el programa corre con Mono y, sin
+# pantalla, dentro de xvfb-run.
+set -euo pipefail
+cd "$(dirname "$0")"
+accion="${1:-start}"; shift || true
+
+paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core"
+faltan=""
+for p in $paquetes; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
+if [ -n "$faltan" ]; then
+  export DEBIAN_FRONTEND=noninteractive
+  apt-get update -qq
+  apt-get install -y -qq $faltan >/dev/null
+fi
+
+export MONO_IOMAP=all
+dotnet build tests/BradaVio.Tests.vbproj -c Release -nologo -v q
+
+con_pantalla() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a "$@"; fi; }
+
+case "$accion" in
+  test)
+    runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+    con_pantalla mono "$runner" tests/bin/Release/net48/BradaVio.Tests.dll -noshadow
+    ;;
+  start)
+    con_pantalla mono src/bin/Release/net48/BradaVio.exe "$@"
+    ;;
+esac
