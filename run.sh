@@ -26,6 +26,8 @@ case "$accion" in
     con_pantalla mono "$runner" tests/bin/Release/net48/BradaVio.Tests.dll -noshadow
     ;;
   start)
-    con_pantalla mono src/bin/Release/net48/BradaVio.exe "$@"
+    # El programa llama a sus herramientas (cmd.exe, pdfs\convert.exe) desde su propia carpeta.
+    cd src/bin/Release/net48
+    con_pantalla mono BradaVio.exe "$@"
     ;;
 esac

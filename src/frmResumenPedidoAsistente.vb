@@ -54,7 +54,7 @@ Public Class frmResumenPedidoAsistente
 
             Try
 
-                ImprimirEnImagen()
+                frmPrincipal.ImprimirEnImagen()
 
             Catch ex As Exception
 
