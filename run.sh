@@ -6,7 +6,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 accion="${1:-start}"; shift || true
 
-paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core"
+paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core mariadb-server"
 faltan=""
 for p in $paquetes; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
 if [ -n "$faltan" ]; then
@@ -14,6 +14,14 @@ if [ -n "$faltan" ]; then
   apt-get update -qq
   apt-get install -y -qq $faltan >/dev/null
 fi
+
+# Los servidores a los que el programa se conecta por nombre se sustituyen en esta máquina.
+for nombre in registro.example; do
+  grep -qE "^127\.0\.0\.1[[:space:]].*\b$nombre\b" /etc/hosts || echo "127.0.0.1 $nombre" >> /etc/hosts
+done
+# Sustituto del servidor de licencias: MariaDB en esta máquina con el esquema de stubs/licencias.
+service mariadb status >/dev/null 2>&1 || service mariadb start >/dev/null
+mysql < stubs/licencias/esquema.sql
 
 export MONO_IOMAP=all
 dotnet build tests/BradaVio.Tests.vbproj -c Release -nologo -v q

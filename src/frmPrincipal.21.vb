@@ -30,7 +30,7 @@ Partial Public Class frmPrincipal
             intentosREGISTRO = intentosREGISTRO + 1
 
             conexion = New MySql.Data.MySqlClient.MySqlConnection()
-            conexion.ConnectionString = "server=" + txtServidor + ";user id=" + txtUSER + ";password=" + txtPASS + ";port=" + txtPORT + ";database=ralterix"
+            conexion.ConnectionString = "server=" + txtServidor + ";user id=" + txtUSER + ";password=" + txtPASS + ";port=" + txtPORT + ";database=hps"
 
             Try
 
@@ -290,7 +290,7 @@ Partial Public Class frmPrincipal
                         ' VAMOS A APROVECHAR PARA GRABAR EL CÓDIGO ENCRIPTADO EN LA LICENCIA FREE QUE HEMOS GRABADO EN
                         ' LA CARPETA DEL PROGRAMA
 
-                        login = AppDomain.CurrentDomain.BaseDirectory + "configuracion\ralterix_licencia.ini"
+                        login = AppDomain.CurrentDomain.BaseDirectory + "configuracion\hps_licencia.ini"
                         arrRows = File.ReadAllLines(login)
                         arrRows(4) = "ESTADO=" + clave
 
