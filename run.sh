@@ -6,7 +6,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 accion="${1:-start}"; shift || true
 
-paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core mariadb-server"
+paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core mariadb-server openssl ca-certificates ca-certificates-mono"
 faltan=""
 for p in $paquetes; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
 if [ -n "$faltan" ]; then
@@ -16,12 +16,20 @@ if [ -n "$faltan" ]; then
 fi
 
 # Los servidores a los que el programa se conecta por nombre se sustituyen en esta máquina.
-for nombre in registro.example; do
+for nombre in registro.example smtp.gmail.com smtp.ono.com; do
   grep -qE "^127\.0\.0\.1[[:space:]].*\b$nombre\b" /etc/hosts || echo "127.0.0.1 $nombre" >> /etc/hosts
 done
 # Sustituto del servidor de licencias: MariaDB en esta máquina con el esquema de stubs/licencias.
 service mariadb status >/dev/null 2>&1 || service mariadb start >/dev/null
 mysql < stubs/licencias/esquema.sql
+# Sustituto de los servidores de correo: stubs/smtp, con un certificado en que esta máquina confía.
+pfx=$(bash stubs/smtp/certificado.sh)
+dotnet build stubs/smtp/smtp.vbproj -c Release -nologo -v q >/dev/null
+mkdir -p /var/lib/bradavio-smtp/correo
+if ! { [ -f /tmp/servidorsmtp.pid ] && kill -0 "$(cat /tmp/servidorsmtp.pid)" 2>/dev/null; }; then
+  nohup mono stubs/smtp/bin/Release/net48/servidorsmtp.exe "$pfx" /var/lib/bradavio-smtp/correo 587 25 > /tmp/servidorsmtp.log 2>&1 &
+  echo $! > /tmp/servidorsmtp.pid
+fi
 
 export MONO_IOMAP=all
 dotnet build tests/BradaVio.Tests.vbproj -c Release -nologo -v q
