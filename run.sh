@@ -34,7 +34,7 @@ fi
 export MONO_IOMAP=all
 dotnet build tests/BradaVio.Tests.vbproj -c Release -nologo -v q
 
-con_pantalla() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a "$@"; fi; }
+con_pantalla() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi; }
 
 case "$accion" in
   test)

@@ -257,6 +257,8 @@ Public Class frmAsistentePaso22
         numero_cuadrosY = imagenManipular.Height * proporcionAsistente / 100
         ReDim PanelPrincipal(0 To numero_cuadrosX, 0 To numero_cuadrosY)
 
+        ' Se carga la foto ya convertida al tamaño elegido, no la original.
+        NombreArchivoACargar = carpetaTrabajo & "\manipulada.jpg"
         frmPrincipal.realizar_carga(False, 0, 1)
 
         Me.Hide()

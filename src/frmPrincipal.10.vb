@@ -637,8 +637,9 @@ Partial Public Class frmPrincipal
     End Function
 
     ''' <summary>
-    ''' Both the figure and the background index of each cell are counted, so the point counts add
-    ''' up to twice the number of cells. Every index must lie in 0..NUMERO_COLORES-1.
+    ''' The background index of each cell is counted, and the figure index too when the cell is not
+    ''' a full square (tipo_figura 8), as the other recounts do. Every index must lie in
+    ''' 0..NUMERO_COLORES-1.
     ''' </summary>
     Public Sub contarColores()
 
@@ -659,6 +660,7 @@ Partial Public Class frmPrincipal
 
                 CoLoRaCtUaL = PanelPrincipal(c, f).cuadroColor.indiceColorFigura
 
+                If PanelPrincipal(c, f).tipo_figura <> 8 Then
                 If coloresImagenCargada(CoLoRaCtUaL).esta = 0 Then
 
                     ' colorCargado receives distinct indices in order of first appearance,
@@ -670,6 +672,7 @@ Partial Public Class frmPrincipal
                 Else
                     coloresImagenCargada(CoLoRaCtUaL).numerodepuntos = coloresImagenCargada(CoLoRaCtUaL).numerodepuntos + 1
 
+                End If
                 End If
 
                 CoLoRaCtUaL = PanelPrincipal(c, f).cuadroColor.indiceColorFondo

@@ -44,7 +44,7 @@ Partial Public Class frmPrincipal
         If bandera = 0 Then
             ' le damos nombre a la ventana en la barra de título si se cargó con éxito
             nombreImagenACargar = NombreArchivoACargar
-            TempBitmap = New Bitmap(NombreArchivoACargar) ' le indicamos que cargue una imagen
+            TempBitmap = New Bitmap(NombreArchivoACargar.Replace("\"c, IO.Path.DirectorySeparatorChar)) ' le indicamos que cargue una imagen
 
             'Se comprueban las dimensiones
             imagen_cargada = True
@@ -125,7 +125,7 @@ Partial Public Class frmPrincipal
             If TempBitmap Is Nothing Then
                 ' le damos nombre a la ventana en la barra de título si se cargó con éxito
                 nombreImagenACargar = NombreArchivoACargar
-                TempBitmap = New Bitmap(NombreArchivoACargar) ' le indicamos que cargue una imagen
+                TempBitmap = New Bitmap(NombreArchivoACargar.Replace("\"c, IO.Path.DirectorySeparatorChar)) ' le indicamos que cargue una imagen
                 imagen_cargada = True
             End If
             ' Each pixel becomes one grid cell, so the grid is exactly the picture size.

@@ -260,7 +260,7 @@ Partial Public Class frmPrincipal
         If (numero_cuadrosY Mod numeroPuntosPorCentimetro) > 0 Then
             puntosY = puntosY + 1
         End If
-        cadena = puntosX & " x " & puntosY
+        cadena = puntosX * tipoLabor & " x " & puntosY * tipoLabor
         graficoPasado.DrawString(frm0Etiquetas(72) + cadena, New Font("Lucida Sans", i, FontStyle.Regular, GraphicsUnit.Point, 1), Brushes.Black, bordeDerechoImpresion + 284, 684 + i)
         ' Total stitches is columns times rows, for example 10 x 5 = 50.
         cadena = CStr(numero_cuadrosX * numero_cuadrosY)

@@ -218,13 +218,13 @@ Partial Public Class frmPrincipal
                 lapizmarco.Width = 1
                 lapizmarco.Color = System.Drawing.Color.Black
                 graficopasado.DrawLine(lapizmarco, margminiaturaX, (i - 1) * dimX + margminiaturaY, margminiaturaX + numero_cuadrosX * dimX, (i - 1) * dimX + margminiaturaY)
-                graficopasado.DrawString(CType(i - 1, String), New Font("Lucida Sans", 8.0, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte)), Brushes.Brown, (i - 1) * dimX + margminiaturaX, margminiaturaY - 20)
+                graficopasado.DrawString(CType(i - 1, String), New Font("Lucida Sans", 8.0, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte)), Brushes.Brown, margminiaturaX - 20, (i - 1) * dimX + margminiaturaY)
 
             End If
             If (i - 1) Mod 60 = 0 Then
                 lapizmarco.Width = 2
                 lapizmarco.Color = System.Drawing.Color.Red
-                graficopasado.DrawLine(lapizmarco, margminiaturaX, (i - 1) * dimX + margminiaturaY, margminiaturaX + numero_cuadrosY * dimX, (i - 1) * dimX + margminiaturaY)
+                graficopasado.DrawLine(lapizmarco, margminiaturaX, (i - 1) * dimX + margminiaturaY, margminiaturaX + numero_cuadrosX * dimX, (i - 1) * dimX + margminiaturaY)
 
             End If
         Next
@@ -234,7 +234,7 @@ Partial Public Class frmPrincipal
                 lapizmarco.Width = 1
                 lapizmarco.Color = System.Drawing.Color.Black
                 graficopasado.DrawLine(lapizmarco, (j - 1) * dimX + margminiaturaX, margminiaturaY, (j - 1) * dimX + margminiaturaX, numero_cuadrosY * dimX + margminiaturaY)
-                graficopasado.DrawString(CType(j - 1, String), New Font("Lucida Sans", 8.0, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte)), Brushes.Brown, margminiaturaX - 20, (j - 1) * dimX + margminiaturaY)
+                graficopasado.DrawString(CType(j - 1, String), New Font("Lucida Sans", 8.0, FontStyle.Regular, GraphicsUnit.Pixel, CType(1, Byte)), Brushes.Brown, (j - 1) * dimX + margminiaturaX, margminiaturaY - 20)
             End If
             ' The red lines every 40 columns here and every 60 rows above fall on the same steps
             ' as puntosdeimpresionX = 40 and puntosdeimpresionY = 60 in PrepararImpresion. If
@@ -250,8 +250,8 @@ Partial Public Class frmPrincipal
     End Sub
     Private Sub ponerMarco(ByRef graficopasado As Graphics)
         graficopasado.DrawLine(Pens.Black, 30, 30, 30 + 1200 + 40, 30)
-        graficopasado.DrawLine(Pens.Black, 30 + 1600 + 40, 30, 30 + 1200 + 40, 30 + 1600 + 40)
-        graficopasado.DrawLine(Pens.Black, 30, 30, 30 + 1200 + 40, 30)
+        graficopasado.DrawLine(Pens.Black, 30 + 1200 + 40, 30, 30 + 1200 + 40, 30 + 1600 + 40)
+        graficopasado.DrawLine(Pens.Black, 30, 30, 30, 30 + 1600 + 40)
         graficopasado.DrawLine(Pens.Black, 30, 30 + 1600 + 40, 30 + 1200 + 40, 30 + 1600 + 40)
 
     End Sub

@@ -448,6 +448,8 @@ Partial Public Class frmPrincipal
 
                 ' se vuelca el panel auxiliar(panelAuxiliarAjustes) en el panel principal (panelPrincipal)
                 VolcarPanelAjustesAlPanelPrincipal(numero_cuadrosX, numero_cuadrosY)
+                ' Al reducir pueden desaparecer colores: la lista y el total de colores se rehacen.
+                ActualizarPaletaColoresImagen()
 
                 ' Efecto de pasar de un panel a otro de golpe
                 diferencia = 2

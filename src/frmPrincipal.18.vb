@@ -564,7 +564,7 @@ Partial Public Class frmPrincipal
 
 
         'FORM 25
-        For i = 0 To 2
+        For i = 0 To 3
             frm24Etiquetas(i) = stringArray(i + j)
         Next
         j = j + 4
@@ -577,7 +577,7 @@ Partial Public Class frmPrincipal
         j = j + 7
 
         'FORM 27
-        For i = 0 To 2
+        For i = 0 To 3
             frm26Etiquetas(i) = stringArray(i + j)
         Next
         j = j + 5

@@ -38,7 +38,7 @@ Partial Public Class frmPrincipal
             coloresImagenCargada(ij).esta = 0
             coloresImagenCargada(ij).numerodepuntos = 0
         Next ij
-        cargarColoresIniciales()
+        contarColores()
         pinta_PanelPrincipal() 'Pinto el panel inicial
         lienzo.Refresh()
     End Sub

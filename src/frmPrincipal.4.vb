@@ -405,12 +405,12 @@ Partial Public Class frmPrincipal
         izquierda_X = CInt((lienzo.Width - numero_cuadrosX * diferencia) / 2)
         margenY = CInt((lienzo.Height - numero_cuadrosY * diferencia) / 2)
 
-        barraH.Top = lienzo.Height + lienzo.Top - 5
+        barraH.Top = lienzo.Height + lienzo.Top
         barraH.Width = lienzo.Width
 
         barraH.Left = lienzo.Left
         barraV.Top = lienzo.Top
-        barraV.Left = lienzo.Width + lienzo.Left + 20
+        barraV.Left = lienzo.Width + lienzo.Left
         barraV.Height = lienzo.Height
 
         grpDimensiones.Left = Me.Width - 160
@@ -892,7 +892,7 @@ Partial Public Class frmPrincipal
             TCvisiblesY = lienzo.Height / diferencia
 
         Else
-            izquierda_X = CInt((lienzo.Width - numero_cuadrosX * diferencia) / 2)
+            margenX = CInt((lienzo.Width - numero_cuadrosX * diferencia) / 2)
             margenY = CInt((lienzo.Height - numero_cuadrosY * diferencia) / 2)
 
             TCvisiblesX = 40
@@ -1118,6 +1118,9 @@ mostrarPaso21:
                                                             Case 4
                                                                 'Se pasa al siguiente formulario
                                                                 frmAsistentePaso3.ShowDialog()
+                                                                ' Pedido terminado: se sale del asistente.
+                                                                terminado = True
+                                                                salir = 1
 
                                                         End Select
                                                 End Select

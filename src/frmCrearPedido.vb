@@ -5,7 +5,7 @@ Imports System.Drawing.Drawing2D
 ''' Turns the colours of the loaded picture into order lines of thread skeins, keeps the total price
 ''' up to date and saves the order with the shipping details.
 ''' </summary>
-Public Class frmCrearPedidoGrafico
+Public Class frmCrearPedido
 
     Dim numeroLineas As Integer
     Dim desplazamientoVertical As Integer
@@ -27,10 +27,10 @@ Public Class frmCrearPedidoGrafico
     Private Sub frmCrearPedido_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Imagen As Bitmap
         Dim ruta As String
-        ruta = System.AppDomain.CurrentDomain.BaseDirectory & "imagenes\fondo.jpg"
+        ruta = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "imagenes", "fondo.jpg")
         Imagen = New Bitmap(ruta)
         Me.BackgroundImage = Imagen
-        ruta = System.AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg"
+        ruta = System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "imagenes", "logoventanas7.jpg")
         Imagen = New Bitmap(ruta)
         pbLogoVentanas.Top = 10
         pbLogoVentanas.Left = 5
@@ -38,7 +38,25 @@ Public Class frmCrearPedidoGrafico
         pbLogoVentanas.Width = Imagen.Width
         pbLogoVentanas.Height = Imagen.Height
         pbLogoVentanas.Image = Imagen
+
+        Me.Text = frm11Etiquetas(0)
+        Label4.Text = frm11Etiquetas(1)
+        Label7.Text = frm11Etiquetas(2)
+        Label3.Text = frm11Etiquetas(3)
+        GroupBox1.Text = frm11Etiquetas(4)
+        Label5.Text = frm11Etiquetas(5)
+        Label1.Text = frm11Etiquetas(6)
+        Button2.Text = frm11Etiquetas(7)
+        Button3.Text = frm11Etiquetas(8)
+        Button1.Text = frm11Etiquetas(9)
+        Button4.Text = frm11Etiquetas(10)
+        DataGridView1.Columns(0).HeaderText = frm11Etiquetas(11)
+        DataGridView1.Columns(1).HeaderText = frm11Etiquetas(12)
+        DataGridView1.Columns(2).HeaderText = frm11Etiquetas(13)
+        DataGridView1.Columns(3).HeaderText = frm11Etiquetas(14)
+
         Label6.Text = "0"
+        Label2.Text = "0"
         numeroLineas = 0
         precioPedido = 0
         ' Price of one skein. Every total and line price is this times the number of skeins.
@@ -52,7 +70,7 @@ Public Class frmCrearPedidoGrafico
         DataGridView1.Columns(1).Width = 80
         DataGridView1.Columns(2).Width = 120 : DataGridView1.Columns(3).Width = 80
 
-        DataGridView1.Width = DataGridView1.Columns(0).Width + DataGridView1.Columns(2).Width + DataGridView1.Columns(2).Width + _
+        DataGridView1.Width = DataGridView1.Columns(0).Width + DataGridView1.Columns(1).Width + DataGridView1.Columns(2).Width + _
             DataGridView1.Columns(3).Width + 4
 
         ' ----------------------------------------------------------------------------------------------------------
@@ -72,7 +90,12 @@ Public Class frmCrearPedidoGrafico
         cargando = True
 
         inicializarLineasPedido()
-        crearLineasPorColor()
+        ' Pedido guardado (menú oculto), pedido a partir del gráfico, o pedido vacío que se llena con la paleta
+        If cargandoPedido Then
+            cargarPedido(pedidoCargar)
+        ElseIf generarPedidoAPartirGrafico Then
+            crearLineasPorColor()
+        End If
         cargando = False
 
     End Sub
@@ -95,13 +118,8 @@ Public Class frmCrearPedidoGrafico
 
                 DataGridView1.Item(1, numeroLineas).Value = coloresImagenCargada(i).colorCargado.codigoPANDA
                 DataGridView1.Item(2, numeroLineas).Value = coloresImagenCargada(i).colorCargado.nombreColor
-                ' Number of skeins is the number of stitches divided by 2500 and rounded up. For
-                ' example, 6000 stitches give 2 plus 1 for the remainder, which is 3 skeins. 5000
-                ' stitches give exactly 2.
-                DataGridView1.Item(3, numeroLineas).Value = Int(coloresImagenCargada(i).numerodepuntos / 2500)
-                If (coloresImagenCargada(i).numerodepuntos Mod 2500) <> 0 Then
-                    DataGridView1.Item(3, numeroLineas).Value = DataGridView1.Item(3, numeroLineas).Value + 1
-                End If
+                ' Number of skeins by the rule of calcularMadejas (madejasColor).
+                DataGridView1.Item(3, numeroLineas).Value = madejasColor(coloresImagenCargada(i).numerodepuntos)
 
                 ' Almacenamos los datos del pedido cargados en memoria de la creación de la imagen
                 lineaPedido(numeroLineas).numeroDeLinea = numeroLineas
@@ -203,18 +221,13 @@ Public Class frmCrearPedidoGrafico
     ''' <summary>
     ''' Reads nine lines in fixed order: name, surnames, phone, email, address, postcode, town,
     ''' province and country. If the file is missing, the shipping variables keep their current
-    ''' values.
+    ''' values. Also used by frmDatosPedido.
     ''' </summary>
-    Private Sub cargarDatosEnvio()
+    Friend Shared Sub cargarDatosEnvio(ByVal ruta As String)
 
-        Dim ruta As String
-        ruta = System.AppDomain.CurrentDomain.BaseDirectory & "\pedidos\datos.txt"
+        Dim archivoentrada As System.IO.StreamReader
 
-        Dim objFSO
-
-        objFSO = CreateObject("Scripting.FileSystemObject")
-
-        If objFSO.FileExists(ruta) Then
+        If System.IO.File.Exists(ruta) Then
 
             archivoentrada = New System.IO.StreamReader(ruta)
 
@@ -232,20 +245,15 @@ Public Class frmCrearPedidoGrafico
 
         End If
 
-        objFSO = Nothing
-
-
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim i As Integer
-        For i = 0 To DataGridView1.Rows.Count - 1
-            DataGridView1.Rows(1).Selected = True
-            DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
-        Next
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        DataGridView1.Rows.Clear()
         DataGridView1.Refresh()
         inicializarLineasPedido()
         numeroLineas = 0
+        Label6.Text = "0"
+        Label2.Text = "0"
 
     End Sub
 
@@ -263,7 +271,10 @@ Public Class frmCrearPedidoGrafico
 
         ' ShowDialog blocks until the palette closes, so PosicionColorSeleccionado is read after
         ' the choice is made.
+        parametro1Formulario = 0
         frmPaleta.ShowDialog()
+        frmPaleta.Dispose()
+        If colorSustitutoINDICE = -1 Then Exit Sub
 
         DataGridView1.Rows.Add(1)
 
@@ -302,8 +313,9 @@ Public Class frmCrearPedidoGrafico
 
         numeroFilasT = DataGridView1.Rows.Count
 
-        ' Only removes a row when the grid has one.
-        If numeroFilasT > 0 Then
+        ' Only removes a row when one of the order lines is selected (not the empty new row).
+        If DataGridView1.CurrentRow IsNot Nothing AndAlso Not DataGridView1.CurrentRow.IsNewRow Then
+            quitarLineaPedido(DataGridView1.CurrentRow.Index)
             DataGridView1.Rows.Remove(DataGridView1.CurrentRow)
         End If
 
@@ -317,6 +329,7 @@ Public Class frmCrearPedidoGrafico
         Next
 
         Label6.Text = precio
+        Label2.Text = numeroLineas
     End Sub
 
     ''' <summary>
@@ -333,8 +346,9 @@ Public Class frmCrearPedidoGrafico
         ' con "datosEnvioNombre] inicializado como nothing (nothing = vacio) "
 
         If datosEnvioNombre = Nothing Then
-            ' Shipping data is loaded from disk only if it has not been filled in yet.
-            cargarDatosEnvio()
+            ' Shipping data is loaded from disk only if it has not been filled in yet, from the
+            ' datos.txt that frmDatosPedido saves (Menu6Opcion3's folder).
+            cargarDatosEnvio(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\BradaVio\pedidos\datos.txt")
         End If
 
         ' Abrimos archivo de salida (si el pedido del día no existe, se crea; si existe, se añade al final
@@ -342,12 +356,15 @@ Public Class frmCrearPedidoGrafico
 
         Dim cadenafichero As String
 
-        ' Hour and minute are not padded, so 9:05 gives pedido95.txt. This constructor replaces an
-        ' existing file with the same name.
-        cadenafichero = System.AppDomain.CurrentDomain.BaseDirectory & "\pedidos\pedido" & Now.Hour & Now.Minute & ".txt"
+        ' This constructor replaces an existing file with the same name.
+        System.IO.Directory.CreateDirectory(System.AppDomain.CurrentDomain.BaseDirectory & "\pedidos")
+        cadenafichero = nombreArchivoPedido(System.AppDomain.CurrentDomain.BaseDirectory & "\pedidos", Now)
 
         archivosalida = New System.IO.StreamWriter(cadenafichero)
 
+        ' El correo del pedido (lo envía Menu6Opcion4)
+        correo = New System.Net.Mail.MailMessage
+        correo.BodyEncoding = System.Text.Encoding.UTF8
         ' Cleared first so that saving again does not add to the text of an earlier order.
         correo.Body = ""
 
@@ -402,7 +419,7 @@ Public Class frmCrearPedidoGrafico
         correo.Body = correo.Body + cadenafichero
 
         Dim i As Integer
-        For i = 0 To numeroLineas
+        For i = 0 To numeroLineas - 1
             lineaPedido(i).numeroDeLinea = numeroLineas
             lineaPedido(i).numeroMadejasPedidas = DataGridView1.Item(3, i).Value
             lineaPedido(i).precioColor = precioMadeja * lineaPedido(i).numeroMadejasPedidas
@@ -416,6 +433,105 @@ Public Class frmCrearPedidoGrafico
 
         Me.Close()
 
+    End Sub
+
+    ''' <summary>
+    ''' Madejas de un color: la regla de frmPrincipal.calcularMadejas (puntosPC puntos por madeja en
+    ''' tipoLabor 1, puntosPD en los demás, redondeando hacia arriba).
+    ''' </summary>
+    Friend Shared Function madejasColor(ByVal numeroPuntos As Integer) As Integer
+        Dim puntos_por_madeja As Integer
+        If tipoLabor = 1 Then
+            puntos_por_madeja = puntosPC
+        Else
+            puntos_por_madeja = puntosPD
+        End If
+        madejasColor = numeroPuntos \ puntos_por_madeja
+        If numeroPuntos Mod puntos_por_madeja <> 0 Then
+            madejasColor = madejasColor + 1
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Quita la línea indice de lineaPedido y corre las siguientes un puesto, como hace el grid al
+    ''' borrar su fila.
+    ''' </summary>
+    Friend Sub quitarLineaPedido(ByVal indice As Integer)
+        Dim i As Integer
+        For i = indice To numeroLineas - 2
+            lineaPedido(i) = lineaPedido(i + 1)
+            lineaPedido(i).numeroDeLinea = i
+        Next
+        numeroLineas = numeroLineas - 1
+        lineaPedido(numeroLineas).indiceColor = -1
+        lineaPedido(numeroLineas).numeroDeLinea = -1
+        lineaPedido(numeroLineas).precioColor = -1
+        lineaPedido(numeroLineas).numeroMadejasPedidas = -1
+        lineaPedido(numeroLineas).codigoPANDA = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Archivo del pedido: carpeta\pedidoAAAAMMDDHHMM.ped (la extensión que abre Menu6Opcion2).
+    ''' </summary>
+    Friend Shared Function nombreArchivoPedido(ByVal carpeta As String, ByVal momento As Date) As String
+        Return carpeta & "\pedido" & Format(momento, "yyyyMMddHHmm") & ".ped"
+    End Function
+
+    ''' <summary>
+    ''' Lee una línea de detalle del archivo que escribe Button4_Click:
+    ''' "Linea Detalle i---> CODIGO PANDA: código Numero madejas: n". Las demás líneas dan False.
+    ''' </summary>
+    Friend Shared Function leerLineaPedido(ByVal linea As String, ByRef codigo As String, ByRef madejas As Integer) As Boolean
+        Dim p1, p2 As Integer
+        p1 = linea.IndexOf("---> CODIGO PANDA: ")
+        p2 = linea.IndexOf(" Numero madejas: ")
+        If Not linea.StartsWith("Linea Detalle ") Or p1 < 0 Or p2 < p1 Then
+            Return False
+        End If
+        codigo = linea.Substring(p1 + 19, p2 - p1 - 19)
+        madejas = CInt(linea.Substring(p2 + 17))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Vuelve a abrir un pedido guardado (menú oculto Menu6Opcion2): una fila por línea de detalle,
+    ''' con el color del catálogo que tiene ese código PANDA.
+    ''' </summary>
+    Private Sub cargarPedido(ByVal ruta As String)
+        Dim linea As String
+        Dim codigo As String = ""
+        Dim madejas, indice, i As Integer
+        Dim precio As Double = 0
+
+        For Each linea In System.IO.File.ReadAllLines(ruta)
+            If leerLineaPedido(linea, codigo, madejas) Then
+                DataGridView1.Rows.Add(1)
+                indice = -1
+                For i = NUMERO_COLORES - 1 To 0 Step -1
+                    If ArrayPicturescolores(i).codigoPANDA = codigo Then indice = i
+                Next
+                If indice <> -1 Then
+                    DataGridView1.Rows(numeroLineas).Cells(0).Style.BackColor = System.Drawing.Color.FromArgb(ArrayPicturescolores(indice).R, _
+                                                                   ArrayPicturescolores(indice).G, _
+                                                                   ArrayPicturescolores(indice).B)
+                    DataGridView1.Item(2, numeroLineas).Value = ArrayPicturescolores(indice).nombreColor
+                    lineaPedido(numeroLineas).indiceColor = indice
+                End If
+                DataGridView1.Item(1, numeroLineas).Value = codigo
+                DataGridView1.Item(3, numeroLineas).Value = madejas
+
+                lineaPedido(numeroLineas).numeroDeLinea = numeroLineas
+                lineaPedido(numeroLineas).codigoPANDA = codigo
+                lineaPedido(numeroLineas).numeroMadejasPedidas = madejas
+                lineaPedido(numeroLineas).precioColor = precioMadeja * madejas
+                precio = precio + lineaPedido(numeroLineas).precioColor
+
+                numeroLineas = numeroLineas + 1
+            End If
+        Next
+
+        Label6.Text = precio
+        Label2.Text = numeroLineas
     End Sub
 
 End Class
