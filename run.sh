@@ -38,8 +38,11 @@ con_pantalla() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-scre
 
 case "$accion" in
   test)
-    runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-    con_pantalla mono "$runner" tests/bin/Release/net48/BradaVio.Tests.dll -noshadow
+    # El ejecutor va junto a las pruebas y sin dominios aparte, para que la carpeta base del
+    # programa (AppDomain.BaseDirectory) sea como al ejecutarlo, con su barra final.
+    cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* tests/bin/Release/net48/
+    cd tests/bin/Release/net48
+    con_pantalla mono xunit.console.exe BradaVio.Tests.dll -appdomains denied
     ;;
   start)
     # El programa llama a sus herramientas (cmd.exe, pdfs\convert.exe) desde su propia carpeta.
