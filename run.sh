@@ -3,10 +3,11 @@
 # programa (bash run.sh start [archivo.hps]). Bajo Linux el programa corre con Mono y, sin
 # pantalla, dentro de xvfb-run.
 set -euo pipefail
+llamada="$PWD"
 cd "$(dirname "$0")"
 accion="${1:-start}"; shift || true
 
-paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core mariadb-server openssl ca-certificates ca-certificates-mono"
+paquetes="mono-devel xvfb xauth imagemagick img2pdf poppler-utils fonts-dejavu-core mariadb-server openssl ca-certificates ca-certificates-mono xchm"
 faltan=""
 for p in $paquetes; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
 if [ -n "$faltan" ]; then
@@ -32,6 +33,8 @@ if ! { [ -f /tmp/servidorsmtp.pid ] && kill -0 "$(cat /tmp/servidorsmtp.pid)" 2>
 fi
 
 export MONO_IOMAP=all
+# Mono pasa el archivo de ayuda (.chm) al visor que nombra esta variable.
+export MONO_HELP_VIEWER=xchm
 dotnet build tests/BradaVio.Tests.vbproj -c Release -nologo -v q
 
 con_pantalla() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi; }
@@ -45,8 +48,15 @@ case "$accion" in
     con_pantalla mono xunit.console.exe BradaVio.Tests.dll -appdomains denied
     ;;
   start)
+    # El programa espera el nombre del .hps entre comillas, como se lo pasa Windows ("%1"); el
+    # Command() de Mono sólo pone comillas a un argumento que lleva espacios.
+    archivo=()
+    if [ $# -gt 0 ]; then
+      a=$(cd "$llamada" && realpath -- "$1")
+      case "$a" in *" "*) archivo=("$a") ;; *) archivo=("\"$a\"") ;; esac
+    fi
     # El programa llama a sus herramientas (cmd.exe, pdfs\convert.exe) desde su propia carpeta.
     cd src/bin/Release/net48
-    con_pantalla mono BradaVio.exe "$@"
+    con_pantalla mono BradaVio.exe "${archivo[@]}"
     ;;
 esac

@@ -38,7 +38,9 @@ Public Class frmAcercaDe
         Label4.Text = frm0Etiquetas(116)
         Label1.Text = frm0Etiquetas(121)
         Label2.Text = frm0Etiquetas(117) & " " & versionHPS
-        If ACTIVAR_OPCIONES_PROFESIONAL Then
+        ' Sólo una licencia PRO validada pone PRO_VALIDA a 1 (la gratuita también activa las
+        ' opciones profesionales).
+        If PRO_VALIDA = 1 Then
             Label3.Text = frm0Etiquetas(118) & " " & frm0Etiquetas(120)
         Else
             Label3.Text = frm0Etiquetas(118) & " " & frm0Etiquetas(119)

@@ -1,7 +1,7 @@
 Imports System.Resources
 Public Class frmAsistentePaso1
     Private Sub frmAsistentePaso1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then
             ' Only a close by the user abandons the wizard; closes started from code, such as
             ' Application.Exit, leave the flag as it was.
             seguirConAsistente = False

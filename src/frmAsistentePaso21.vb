@@ -13,7 +13,7 @@ Public Class frmAsistentePaso21
 
     Private Sub frmAsistentePaso21_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Solo el cierre por el usuario abandona el asistente; los botones ocultan el formulario.
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then
             seguirConAsistente = False
         End If
     End Sub

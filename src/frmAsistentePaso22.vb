@@ -1,8 +1,9 @@
 Public Class frmAsistentePaso22
 
     Private Sub frmAsistentePaso22_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a close by the user ends the wizard. Me.Hide elsewhere never raises this event.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' Only a close by the user ends the wizard. Me.Hide elsewhere raises this event only under
+        ' Mono, and then the form is already hidden.
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then
             seguirConAsistente = False
         End If
     End Sub
@@ -179,7 +180,8 @@ Public Class frmAsistentePaso22
             j = j + 1
         Next
         argumento(j) = """"
-        Label7.Text = argumento
+        ' Solo la parte escrita del vector: los Chr(0) que siguen cortarían la orden de convert.
+        Label7.Text = New String(argumento, 0, j + 1)
 
         j = 0
         rutica3 = carpetaTrabajo & "\manipulada.jpg"
@@ -191,7 +193,7 @@ Public Class frmAsistentePaso22
             j = j + 1
         Next
         argumento2(j) = """"
-        Label8.Text = argumento2
+        Label8.Text = New String(argumento2, 0, j + 1)
 
 
         ' Int drops the fraction, so 47.8 becomes 47, and the resize percentage and the grid

@@ -14,7 +14,7 @@ Public Class frmDatosPedidoAsistente
 
     Private Sub frmDatosPedidoAsistente_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Los botones solo ocultan el formulario; cerrar la ventana es salir del asistente.
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then
             parametro2Formulario = 4
             seguirConAsistente = False
         End If

@@ -65,7 +65,7 @@ Public Class frmLimpiarLienzo
         frmPrincipal.btnRehacer.Enabled = False
         frmPrincipal.btnDeshacer.Enabled = False
 
-        Me.Close()
+        Me.DialogResult = DialogResult.OK 'cierra el diálogo indicando que se ha limpiado el lienzo
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancelar.Click

@@ -70,12 +70,12 @@ Public Class frmManipuladorImagenes
 
         Me.Text = etiquetas(0)
         Label4.Text = etiquetas(1)
-        Label1.Text = etiquetas(2) & " " & anchoImagen & " x " & altoImagen
-        lblAncho.Text = etiquetas(3)
-        lblAlto.Text = etiquetas(4)
-        chkMantenerProporciones.Text = etiquetas(5)
-        btnAceptar.Text = etiquetas(7)
-        btnCancelar.Text = etiquetas(8)
+        Label1.Text = etiquetas(2) & " " & anchoImagen & " x " & altoImagen & " " & etiquetas(3)
+        lblAncho.Text = etiquetas(5)
+        lblAlto.Text = etiquetas(6)
+        chkMantenerProporciones.Text = etiquetas(7)
+        btnAceptar.Text = etiquetas(8)
+        btnCancelar.Text = etiquetas(9)
 
         Dim xbtn As Integer = (Me.Width - btnAceptar.Width - btnCancelar.Width) / 3
         btnAceptar.Left = xbtn
@@ -113,7 +113,7 @@ Public Class frmManipuladorImagenes
     ''' </summary>
     Friend Function ErrorDimension(ByVal texto As String, ByVal minimo As Integer, ByVal maximo As Integer) As String
         Dim cont As Integer
-        Dim mensaje As String = etiquetas(9) & " " & minimo & " - " & maximo
+        Dim mensaje As String = etiquetas(12)
 
         If texto = "" Then Return mensaje
         For cont = 0 To texto.Length - 1
@@ -142,9 +142,9 @@ Public Class frmManipuladorImagenes
             If CInt(tbAncho.Text) Mod numeroPuntosPorCentimetro > 0 Then cmsX = cmsX + 1
             cmsY = Int(CInt(tbAlto.Text) / numeroPuntosPorCentimetro)
             If CInt(tbAlto.Text) Mod numeroPuntosPorCentimetro > 0 Then cmsY = cmsY + 1
-            Label2.Text = etiquetas(6) & " " & tbAncho.Text & " x " & tbAlto.Text & " (" & cmsX * tipoLabor & " x " & cmsY * tipoLabor & " cm)"
+            Label2.Text = etiquetas(4) & ": " & tbAncho.Text & " x " & tbAlto.Text & " (" & cmsX * tipoLabor & " x " & cmsY * tipoLabor & " cm)"
         Else
-            Label2.Text = etiquetas(6)
+            Label2.Text = etiquetas(4)
         End If
     End Sub
 

@@ -133,7 +133,7 @@ Public Class frmNuevoLienzo
             ' A new canvas has no history, so undo and redo start disabled.
             frmPrincipal.btnRehacer.Enabled = False
             frmPrincipal.btnDeshacer.Enabled = False
-            Me.Close()
+            Me.DialogResult = DialogResult.OK 'cierra el diálogo indicando que se ha creado el lienzo
         End If
     End Sub
 

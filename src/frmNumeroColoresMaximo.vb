@@ -76,6 +76,7 @@ Public Class frmNumeroColoresMaximo
       Texto = File.ReadAllLines(archivoNombre)
 
       MAX_COLORES_GRAFICO = txtNumeroMaximo.Text
+      If LIMITAR_NUMERO_COLORES Then frmPrincipal.txtNumeroColores.Text = totalColoresImagenCargada & " (Max." & MAX_COLORES_GRAFICO & ")" 'el contador muestra ya el nuevo límite
 
       Texto(2) = frmPrincipal.Encriptar(txtNumeroMaximo.Text)
       File.WriteAllLines(archivoNombre, Texto)

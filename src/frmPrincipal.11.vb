@@ -223,15 +223,16 @@ Partial Public Class frmPrincipal
                     ' colour always share a symbol.
                     PanelPrincipal(num_dibujando_tplX, num_dibujando_tplY).simbolo = estarepetido
                     PanelPrincipal(num_dibujando_tplX, num_dibujando_tplY).tipo_figura = 8
-                    frmCargandoImagen.barracarga.Value = frmCargandoImagen.barracarga.Value + 1
-                    ' This is the percentage done, truncated by Int. For example, 59999 of
-                    ' 120000 shows 49.
-                    frmCargandoImagen.Label2.Text = Int((frmCargandoImagen.barracarga.Value * 100) / frmCargandoImagen.barracarga.Maximum)
-                    ' This lets the loading form repaint while the scan runs. Other events can
-                    ' also run meanwhile, which is why the canvas is disabled at the start of
-                    ' the load.
-                    Application.DoEvents()
                 Next num_dibujando_tplY
+                ' La barra avanza una columna cada vez: repintarla en cada píxel hace la carga muy lenta.
+                frmCargandoImagen.barracarga.Value = frmCargandoImagen.barracarga.Value + numero_cuadrosY
+                ' This is the percentage done, truncated by Int. For example, 59999 of
+                ' 120000 shows 49.
+                frmCargandoImagen.Label2.Text = Int((frmCargandoImagen.barracarga.Value * 100) / frmCargandoImagen.barracarga.Maximum)
+                ' This lets the loading form repaint while the scan runs. Other events can
+                ' also run meanwhile, which is why the canvas is disabled at the start of
+                ' the load.
+                Application.DoEvents()
                 frmCargandoImagen.Focus()
                 frmCargandoImagen.Refresh()
             Next num_dibujando_tplX

@@ -182,8 +182,9 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub Menu2_LimpiarElLienzoActual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu2Opcion3.Click
-        frmLimpiarLienzo.ShowDialog()
+        Dim limpiado As Boolean = (frmLimpiarLienzo.ShowDialog() = DialogResult.OK)
         frmLimpiarLienzo.Dispose()
+        If Not limpiado Then Exit Sub 'al cancelar, el bordado y sus colores se quedan como estaban
         limpiarColoresImagencargada()
 
         ColorSeleccionado.R = ArrayPicturescolores(8).R
@@ -351,7 +352,7 @@ Partial Public Class frmPrincipal
                     PanelPrincipal(i, j).cuadroColor.colorFiguraB = archivoEntrada.ReadLine - 111
                     labor = archivoEntrada.ReadLine - 52
 
-                    If ((PanelPrincipal(i, j).cuadroColor.colorFondoR < 0) Or (PanelPrincipal(i, j).cuadroColor.colorFondoG < 0) Or (PanelPrincipal(i, j).cuadroColor.colorFondoB < 0) Or (labor < 0) Or (labor > UBound(coloresImagenCargada)) Or (labor > UBound(colorDMC))) Then
+                    If ((PanelPrincipal(i, j).cuadroColor.colorFiguraR < 0) Or (PanelPrincipal(i, j).cuadroColor.colorFiguraG < 0) Or (PanelPrincipal(i, j).cuadroColor.colorFiguraB < 0) Or (labor < 0) Or (labor > UBound(coloresImagenCargada)) Or (labor > UBound(colorDMC))) Then
                         salir = True
                         parametro1Formulario = 17
                         frmMensajesVersiones.ShowDialog()

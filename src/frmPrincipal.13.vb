@@ -277,21 +277,24 @@ Partial Public Class frmPrincipal
         j = 10
         ' Each palette colour gets one row 25 units below the previous one, so colour 4 starts at
         ' y = 100.
-        For x As Integer = 0 To totalColoresImagenCargada - 1
+        Dim fila As Integer = 0 'fila de la lista: solo los colores que están en el bordado
+        For x As Integer = 0 To NUMERO_COLORES - 1
+            If coloresImagenCargada(x).esta = 0 Then Continue For
             Picture1 = New System.Windows.Forms.PictureBox
             Picture1.Width = 20
             Picture1.Height = 20
-            Picture1.Top = 25 * x
+            Picture1.Top = 25 * fila
             Picture1.Left = bordeDerechoImpresion
             Picture1.BorderStyle = BorderStyle.FixedSingle
             Picture1.BackColor = Color.FromArgb(coloresImagenCargada(x).colorCargado.R, coloresImagenCargada(x).colorCargado.G, coloresImagenCargada(x).colorCargado.B)
             pincelColor = New SolidBrush(Color.FromArgb(coloresImagenCargada(x).colorCargado.R, coloresImagenCargada(x).colorCargado.G, coloresImagenCargada(x).colorCargado.B))
             ' The swatch is 20 x 20 at bordeDerechoImpresion. The name is drawn 30 units to its
             ' right and the index 200 units to its right.
-            graficopasado.FillRectangle(pincelColor, bordeDerechoImpresion, 25 * x, 20, 20)
-            graficopasado.DrawString(coloresImagenCargada(x).colorCargado.nombreColor, New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 30, 25 * x)
-            graficopasado.DrawString(CStr(coloresImagenCargada(x).colorCargado.indiceColor), New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 200, 25 * x)
+            graficopasado.FillRectangle(pincelColor, bordeDerechoImpresion, 25 * fila, 20, 20)
+            graficopasado.DrawString(coloresImagenCargada(x).colorCargado.nombreColor, New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 30, 25 * fila)
+            graficopasado.DrawString(CStr(coloresImagenCargada(x).colorCargado.indiceColor), New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 200, 25 * fila)
             Picture1 = Nothing
+            fila = fila + 1
         Next
     End Sub
 

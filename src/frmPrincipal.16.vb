@@ -204,6 +204,8 @@ Partial Public Class frmPrincipal
                             pking(4) = pt5
                             pking(5) = pt6
                             graficopasado.FillPolygon(brocha1, pking)
+                        Case 15 'línea ancha en la parte inferior
+                            graficopasado.FillRectangle(brocha1, dimxframemarco, dimyframemarco + dimX - 3, dimX, 3)
                     End Select
                 End If
             Next
@@ -452,6 +454,8 @@ Partial Public Class frmPrincipal
                 pking(4) = pt5
                 pking(5) = pt6
                 graficopasado.FillPolygon(brocha, pking)
+            Case 15 'línea ancha en la parte inferior
+                graficopasado.FillRectangle(brocha, dimX, dimY + diferencialocal - 3, diferencialocal, 3)
 
         End Select
 
@@ -470,20 +474,13 @@ Partial Public Class frmPrincipal
             ImprimirEnImagen()
         Else
             Try
-                archivoEntrada = New IO.StreamReader("d:\ZZZZZZZZZZZ.pdf")
-                ' Print runs only once the reader has opened. Finally closes the reader whether or
-                ' not Print throws. Any exception from either step ends as a message box and does
-                ' not reach the caller.
-                Try
-                    Dim printFont As New System.Drawing.Font("Arial", 10)
-                    Dim pagImprimirP As New Printing.PrintDocument
-                    AddHandler pagImprimirP.PrintPage, AddressOf pagImprimir
-                    ' Print is synchronous. It raises PrintPage once per page until the handler
-                    ' sets HasMorePages to False.
-                    pagImprimirP.Print()
-                Finally
-                    archivoEntrada.Close()
-                End Try
+                ' Any exception from Print ends as a message box and does not reach the caller.
+                Dim printFont As New System.Drawing.Font("Arial", 10)
+                Dim pagImprimirP As New Printing.PrintDocument
+                AddHandler pagImprimirP.PrintPage, AddressOf pagImprimir
+                ' Print is synchronous. It raises PrintPage once per page until the handler
+                ' sets HasMorePages to False.
+                pagImprimirP.Print()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -535,14 +532,16 @@ Partial Public Class frmPrincipal
         cargarColoresIniciales()
     End Sub
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles Menu1Opcion1.Click
-        limpiarColoresImagencargada()
         Menu4Opcion5.Enabled = False 'la opcion de cargar una imagen solo puede ser llamada al crear el lienzo por tanto se pone a false
         ' ShowDialog blocks, so the menu set-up and colour initialization below run only after the
-        ' dialog closes. They run whatever result the dialog returns.
-        frmNuevoLienzo.ShowDialog()
+        ' dialog closes. Los colores y el bordado solo se reinician si se ha creado el lienzo (no al cancelar).
+        Dim lienzoCreado As Boolean = (frmNuevoLienzo.ShowDialog() = DialogResult.OK)
         frmNuevoLienzo.Dispose()
         activacionMenuAjustes()
-        inicializarArraysdeColores()
+        If lienzoCreado Then
+            limpiarColoresImagencargada()
+            inicializarArraysdeColores()
+        End If
 
     End Sub
 

@@ -197,7 +197,7 @@ Partial Public Class frmPrincipal
                     sacornt = Color.FromArgb(panelAuxiliarAjustes(i, j).cuadroColor.colorFiguraR, panelAuxiliarAjustes(i, j).cuadroColor.colorFiguraG, panelAuxiliarAjustes(i, j).cuadroColor.colorFiguraB)
 
                     nuevoColor = New SolidBrush(sacornb)
-                    graficoAuxiliarAjustes.FillRectangle(nuevoColor, i * numero_auxiliar, j * numero_auxiliar, numero_auxiliar, numero_auxiliar)
+                    graficoAuxiliarAjustes.FillRectangle(nuevoColor, (i - 1) * numero_auxiliar, (j - 1) * numero_auxiliar, numero_auxiliar, numero_auxiliar)
                 Next
             Next
         End If
@@ -271,6 +271,8 @@ Partial Public Class frmPrincipal
     ''' </summary>
     Private Sub VolcarPanelPrincipalAlPanelAjustes()
 
+        'El panel auxiliar ha de ser al menos del tamaño del bordado, que puede haber crecido desde que se dimensionó
+        If UBound(panelAuxiliarAjustes, 1) < numero_cuadrosX Or UBound(panelAuxiliarAjustes, 2) < numero_cuadrosY Then ReDim panelAuxiliarAjustes(numero_cuadrosX, numero_cuadrosY)
         For x = 1 To numero_cuadrosX
             For y = 1 To numero_cuadrosY
 

@@ -64,11 +64,12 @@ Partial Public Class frmPrincipal
                         If objDs.Tables(0).Rows.Count > 0 Then
                             If CInt(objDs.Tables(0).Rows(0).Item(7)) = 0 Then
                                 frmMensajesVersiones.Close()
-                                frmMensajesVersiones.Dispose()
                                 parametro1Formulario = 2
 
-                                frmMensajesVersiones.ShowDialog()
-                                frmMensajesVersiones.Dispose()
+                                ' el aviso 16 sigue abierto hasta que acabe este tick: el aviso de bloqueo va en otra ventana
+                                Dim avisoBloqueo As New frmMensajesVersiones
+                                avisoBloqueo.ShowDialog()
+                                avisoBloqueo.Dispose()
                                 conexion.Close()
                                 Me.Close()
                             Else

@@ -78,7 +78,8 @@ Partial Public Class frmPrincipal
         End If
 
 
-        CargarEtiquetas()
+        ' Las etiquetas se leen de hps.ini: si falta, se salta para que el aviso de abajo se muestre.
+        If System.IO.File.Exists(System.AppDomain.CurrentDomain.BaseDirectory & "configuracion\hps.ini") Then CargarEtiquetas()
 
         Dim existeArchivo As String
         Dim linea() As String

@@ -363,6 +363,24 @@ Partial Public Class frmPrincipal
 
     End Sub
 
+    'El cuadro bajo el puntero pasa a ser el punto activo: su posición y sus colores se muestran
+    Private Sub lienzo_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lienzo.MouseMove
+        calcula_cuadro_activo(e.X, e.Y)
+        If fila > 0 And columna > 0 And columna <= numero_cuadrosX And fila <= numero_cuadrosY Then
+            txtPosicionCursorX.Text = columna
+            txtPosicionCursorY.Text = fila
+            pbColorActual.BackColor = Color.FromArgb(PanelPrincipal(columna, fila).cuadroColor.colorFondoR, PanelPrincipal(columna, fila).cuadroColor.colorFondoG, PanelPrincipal(columna, fila).cuadroColor.colorFondoB)
+            pbColorActualFig.BackColor = Color.FromArgb(PanelPrincipal(columna, fila).cuadroColor.colorFiguraR, PanelPrincipal(columna, fila).cuadroColor.colorFiguraG, PanelPrincipal(columna, fila).cuadroColor.colorFiguraB)
+        End If
+    End Sub
+
+    'Al soltar el botón se dibuja la figura elegida (cuadro, cuadro relleno, línea o círculo) desde donde se pulsó
+    Private Sub lienzo_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lienzo.MouseUp
+        If dibujarFigura <> 0 And e.Button = Windows.Forms.MouseButtons.Left Then
+            calcula_cuadros_afectados(dibujarFigura, arrastre_inicio_X, arrastre_inicio_Y, e.X, e.Y)
+        End If
+    End Sub
+
 
     Private Sub pinta_contorno()
 

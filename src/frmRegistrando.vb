@@ -54,6 +54,7 @@ Public Class frmRegistrando
             parametro1Formulario = 10
             frmMensajesVersiones.ShowDialog()
             frmMensajesVersiones.Dispose()
+            Me.Close()
             Exit Sub
         End If
         intentosREGISTRO = intentosREGISTRO + 1

@@ -58,11 +58,14 @@ Public Class frmResumenPedidoAsistente
 
             Catch ex As Exception
 
-                ' A failure while drawing the chart only sets this value. Building and sending the
-                ' email still go ahead afterwards.
+                ' A failure while drawing the chart shows the send-failure message and sends
+                ' nothing: the mail would carry an earlier chart PDF, or none.
                 parametro1Formulario = 4
 
                 Dim outText As Integer = 0
+                frmMensajesGenericos.ShowDialog()
+                frmMensajesGenericos.Dispose()
+                Exit Sub
 
             End Try
 
@@ -110,7 +113,7 @@ Public Class frmResumenPedidoAsistente
                 If datosZona = 0 Then
                     cadenaCuerpoCorreo = frm11Etiquetas(96) & vbNewLine 'pareceria que no fuera necesario pero luego en el cuerpo de mensaje hay un error si es cadena vacia
                 Else
-                    cadenaCuerpoCorreo = frm11Etiquetas(96) & vbNewLine
+                    cadenaCuerpoCorreo = frm11Etiquetas(97) & vbNewLine
                 End If
                 cadenaCuerpoCorreo = frm11Etiquetas(39) & cadenaCuerpoCorreo & vbNewLine
                 correoAsistente.Body = correoAsistente.Body & cadenaCuerpoCorreo
@@ -247,6 +250,7 @@ Public Class frmResumenPedidoAsistente
                         client.Send(correoAsistente)
                         client.Dispose()
                     Catch ex As Exception
+                        frmAsistenteEsperarEnvioCorreo.Dispose()
                         parametro1Formulario = 4
                         Call frmMensajesGenericos.ShowDialog()
                         frmMensajesGenericos.Close()
@@ -292,6 +296,7 @@ Public Class frmResumenPedidoAsistente
                             correo.To.Add(datosEnvioEMail)
                         Catch ex As Exception
                             resultado = 0
+                            frmAsistenteEsperarEnvioCorreo.Dispose()
                             parametro1Formulario = 3
                             Call frmMensajesGenericos.ShowDialog()
                             'y cerrar la ventana de mensajes
@@ -305,6 +310,7 @@ Public Class frmResumenPedidoAsistente
                                 client2.Dispose()
                             Catch ex2 As Exception
                                 resultado = 0
+                                frmAsistenteEsperarEnvioCorreo.Dispose()
                                 parametro1Formulario = 4
                                 Call frmMensajesGenericos.ShowDialog()
                                 frmMensajesGenericos.Close()
@@ -346,9 +352,10 @@ Public Class frmResumenPedidoAsistente
 
     Private Sub frmResumenPedidoAsistente_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Only closing from the title bar or with Alt+F4 stops the wizard. The buttons call Hide,
-        ' which does not raise FormClosing, so the caller decides from parametro3Formulario.
-        If e.CloseReason = CloseReason.UserClosing Then
+        ' Only closing from the title bar or with Alt+F4 stops the wizard. The buttons call Hide
+        ' (under Mono Hide raises FormClosing too, with the form already hidden), so the caller
+        ' decides from parametro3Formulario.
+        If e.CloseReason = CloseReason.UserClosing And Me.Visible Then
             seguirConAsistente = False
         End If
 

@@ -1335,6 +1335,13 @@ Partial Public Class frmSimulacion
                         c(15, 1) = PanelPrincipal(x, y).cuadroColor.colorFiguraG
                         c(15, 2) = PanelPrincipal(x, y).cuadroColor.colorFiguraB
 
+                    Case Else 'cuadro sin puntada: se ve la tela (el color de fondo) en las 16 celdas
+                        For k As Integer = 0 To 15
+                            c(k, 0) = PanelPrincipal(x, y).cuadroColor.colorFondoR
+                            c(k, 1) = PanelPrincipal(x, y).cuadroColor.colorFondoG
+                            c(k, 2) = PanelPrincipal(x, y).cuadroColor.colorFondoB
+                        Next
+
                 End Select
 
 

@@ -419,10 +419,8 @@ Partial Class frmSimulacion
                 diferenciaSimulacion = 1
             Else
                 ajusteNumerico = 1
-                ' This branch is reached only for square grids that fit. It stores how many whole
-                ' pixels per cell fit vertically, truncated. Example: height 700 and 120 cells
-                ' give 5. Every other branch stores 1.
-                diferenciaSimulacion = Int(lienzoSimulacion.Height / numero_cuadrosYSimulacion)
+                ' This branch is reached only for square grids that fit.
+                diferenciaSimulacion = 1 'un píxel por celda, como en los demás casos: el bitmap es de X*4 por Y*4
             End If
 
             'REF: 8923YTE

@@ -61,7 +61,6 @@ Public Class frmVisualizarAsistente
         End If
         ' Setting Checked raises the CheckedChanged handlers below, which rewrite
         ' ASISTENTE_ACTIVO.
-        RadioButton1.Checked = True
         parametro1Formulario = 1
 
         Label1.Font = New Font("Lucida", 10, FontStyle.Regular)
@@ -71,9 +70,9 @@ Public Class frmVisualizarAsistente
         Label1.Left = (Me.Width - Label1.Width) / 2
 
         If ASISTENTE_ACTIVO Then
-            RadioButton2.Checked = True
-        Else
             RadioButton1.Checked = True
+        Else
+            RadioButton2.Checked = True
         End If
 
 
@@ -82,7 +81,7 @@ Public Class frmVisualizarAsistente
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim fichero As String
-        fichero = System.AppDomain.CurrentDomain.BaseDirectory & "\configuracion\ralterix.ini"
+        fichero = System.AppDomain.CurrentDomain.BaseDirectory & "\configuracion\hps.ini"
         Dim vectorCadenas As String()
         ' The file needs at least five lines. The fifth holds the assistant flag, and every line
         ' is written back.

@@ -125,7 +125,7 @@ Public Class impresion
 
         Dim miMiniatura As Bitmap
 
-        nombre = AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg"
+        nombre = (AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
         ' A missing file throws here and stops the load. The bitmap keeps its file open for as
         ' long as the bitmap exists.
         miMiniatura = New Bitmap(nombre)
@@ -138,12 +138,12 @@ Public Class impresion
         pbLogoVentanas.Image = miMiniatura
 
         'cargamos el fondo de pantalla
-        nombre = AppDomain.CurrentDomain.BaseDirectory & "imagenes\fondo.jpg"
+        nombre = (AppDomain.CurrentDomain.BaseDirectory & "imagenes\fondo.jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
         miMiniatura = New Bitmap(nombre)
         Me.BackgroundImage = miMiniatura
 
         'asignamos el icono a la ventana de Generar PDF
-        nombre = AppDomain.CurrentDomain.BaseDirectory & "imagenes\" & iconoVentanas
+        nombre = (AppDomain.CurrentDomain.BaseDirectory & "imagenes\" & iconoVentanas).Replace("\"c, IO.Path.DirectorySeparatorChar)
         Dim fichIcono As Icon
         fichIcono = New Icon(nombre)
         Me.Icon = fichIcono
@@ -215,15 +215,17 @@ Public Class impresion
             AddHandler miniImagenes(x).MouseClick, AddressOf RatonPulsadoSobreUnaPagina 'asociamos el maejador del raton dentro del objeto pasarlarton
 
 
+            graphicssuperficie.DrawImage(picturesPaginasImprimirCodigos(x).Image, 0, 0, 80, 120) 'miniatura de la página con códigos
             miniImagenes(x).Image = bitmapimagen.Clone()
 
 
             miniImagenes(x).BorderStyle = BorderStyle.FixedSingle
 
-            ' Both stores start from the same blank 80 × 120 bitmap, but each gets its own copy.
+            ' Each store keeps its own copy: the codes thumbnail here, the colours one below.
             AlmacenMiniImagenesCodigos(x) = miniImagenes(x).Image.Clone()
 
 
+            graphicssuperficie.DrawImage(picturesPaginasImprimir(x).Image, 0, 0, 80, 120) 'miniatura de la página con colores
             miniImagenes(x).Image = bitmapimagen.Clone()
 
 
@@ -483,7 +485,7 @@ Public Class impresion
             End If
 
 
-            direccionDestino = "d:\archivo" & direccion & ".jpg "
+            direccionDestino = (carpetaTrabajo & "\archivo" & direccion & ".jpg").Replace("\"c, IO.Path.DirectorySeparatorChar)
 
             If RadioButton2.Checked = True Then
                 picturesPaginasImprimirCodigos(i).Image.Save(direccionDestino, System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -580,7 +582,7 @@ Public Class impresion
 
 
 
-        Label1.Text = New String(vectorcadena2)
+        Label1.Text = New String(vectorcadena2, 0, longitud2 + 3)
 
 
         longitud2 = 0
@@ -611,13 +613,13 @@ Public Class impresion
 
         vectorcadena3(longitud2) = Convert.ToChar(34)
 
-        Label2.Text = New String(vectorcadena3)
+        Label2.Text = New String(vectorcadena3, 0, longitud2 + 1)
 
 
-        comand2 = "cmd.exe /c pdfs\convert.exe -density 600 d:\archivo*.jpg d:\mierda.pdf"
+        comand2 = "cmd.exe /c pdfs\convert.exe -density 600 " & Label1.Text & "archivo*.jpg " & Label2.Text
         ' Window style 0 hides the console, and True makes this call wait until the conversion
         ' ends, so the deletion below only starts after it.
-        Shell(comand2, 0, True)
+        If rutaGrafica2 <> "" Then Shell(comand2, 0, True)
 
         Label1.Text = """" & carpetaTrabajo & """"
         'borramos las imágenes jpg de la carpeta de trabajo
@@ -819,7 +821,7 @@ Public Class impresion
         'escribimos la cabecera de la página
         nuevoArchivoPDF.SetXY(10, 5)
 
-        nuevoArchivoPDF.Image("d:\logo.jpg", 10, 10, 15, 15, "", 0)
+        nuevoArchivoPDF.Image(AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg", 10, 10, 15, 15, "", 0)
 
         nuevoArchivoPDF.SetFillColor(255, 255, 255)
 
@@ -930,7 +932,7 @@ Public Class impresion
 
         nuevoArchivoPDF.SetXY(10, 5)
 
-        nuevoArchivoPDF.Image("d:\logo.jpg", 10, 10, 15, 15, "", 0)
+        nuevoArchivoPDF.Image(AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg", 10, 10, 15, 15, "", 0)
 
         nuevoArchivoPDF.SetFillColor(255, 255, 255)
 
@@ -1005,7 +1007,7 @@ Public Class impresion
         'escribimos la cabecera de la página
         nuevoArchivoPDF.SetXY(10, 5)
 
-        nuevoArchivoPDF.Image("d:\logo.jpg", 10, 10, 15, 15, "", 0)
+        nuevoArchivoPDF.Image(AppDomain.CurrentDomain.BaseDirectory & "imagenes\logoventanas7.jpg", 10, 10, 15, 15, "", 0)
 
         nuevoArchivoPDF.SetFillColor(255, 255, 255)
 
@@ -1019,7 +1021,7 @@ Public Class impresion
         nuevoArchivoPDF.SetXY(30, 25)
         ' The picture takes 160 × 210 from (30, 25) and ends at y = 235, so the information lines
         ' start at 239.
-        nuevoArchivoPDF.Image("d:\torre.jpg", 30, 25, 160, 210, "", 0)
+        nuevoArchivoPDF.Image(AppDomain.CurrentDomain.BaseDirectory & "imagenes\torre.jpg", 30, 25, 160, 210, "", 0)
         nuevoArchivoPDF.SetFillColor(255, 255, 255)
 
 
@@ -1086,7 +1088,7 @@ Public Class impresion
         nuevoArchivoPDF.Cell(95, 5, " www.velora.example o en el teléfono 900 000 000", 14, 0, 0, 1, "")
 
 
-        nuevoArchivoPDF.SaveAsFile("d:\ZZZZZZZZZZZ.pdf")
+        nuevoArchivoPDF.SaveAsFile(carpetaTrabajo & "\ZZZZZZZZZZZ.pdf")
     End Sub
 
     Private Sub activar_primera_opcion()
