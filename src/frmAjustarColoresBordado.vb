@@ -83,6 +83,11 @@ Public Class frmAjustarColoresBordado
         Me.Close()
     End Sub
 
+    Private Sub frmAjustarColoresBordado_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Una cifra mal escrita en la caja no impide cancelar ni cerrar con la X.
+        e.Cancel = False
+    End Sub
+
     Private Sub btnContinuar_Click(sender As System.Object, e As System.EventArgs) Handles btnContinuar.Click
         ' Una caja vacía o con error deja el formulario abierto.
         If txtNumeroColores.Text <> "" AndAlso ErrorNumeroColores(txtNumeroColores.Text) = "" Then

@@ -184,6 +184,11 @@ Public Class frmAjustarPuntosBordado
         Me.Close()
     End Sub
 
+    Private Sub frmAjustarPuntosBordado_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Una cifra mal escrita en la caja no impide cancelar ni cerrar con la X.
+        e.Cancel = False
+    End Sub
+
     Private Sub btnContinuar_Click(sender As System.Object, e As System.EventArgs) Handles btnContinuar.Click
         Dim errorX, errorY As String
 

@@ -1152,6 +1152,9 @@ mostrarPaso21:
 
 
                 End If
+                ' Bajo Mono, un paso modal que se oculta (Me.Hide) deja esta ventana deshabilitada:
+                ' al volver al editor se habilita de nuevo (en Windows ya lo está).
+                Me.Enabled = True
                 Exit Do
             Loop
 
