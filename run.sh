@@ -45,7 +45,8 @@ case "$accion" in
     # programa (AppDomain.BaseDirectory) sea como al ejecutarlo, con su barra final.
     cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* tests/bin/Release/net48/
     cd tests/bin/Release/net48
-    con_pantalla mono xunit.console.exe BradaVio.Tests.dll -appdomains denied
+    con_pantalla mono xunit.console.exe BradaVio.Tests.dll -appdomains denied | tee resultado.txt
+    sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/echo "$((\1-\2-\3)) passed, $((\2+\3)) failed"/p' resultado.txt | bash
     ;;
   start)
     # El programa espera el nombre del .hps entre comillas, como se lo pasa Windows ("%1"); el
