@@ -105,8 +105,9 @@ Public Class frmAsistentePaso1
 
     Private Sub frmAsistentePaso1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' Any close of this step ends the whole application, so the buttons only hide the form to
-        ' move on.
-        Application.Exit()
+        ' move on. Under Mono, hiding this step when it is shown again after Back raises this event
+        ' too, with the form already hidden, as in the other steps' FormClosing.
+        If Me.Visible Then Application.Exit()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

@@ -113,6 +113,7 @@ Partial Public Class frmPrincipal
                     frmMensajesVersiones.ShowDialog()
                     frmMensajesVersiones.Dispose()
                     Me.Close()
+                    Exit Sub
                 End If
 
                 FREE_LOCAL = 0
@@ -175,6 +176,7 @@ Partial Public Class frmPrincipal
                         frmComprobandoLicencia.Dispose()
                         If PRO_VALIDA = 0 Then
                             Me.Close()
+                            Exit Sub
                         End If
                         ACTIVAR_OPCIONES_PROFESIONAL = True
                     Else
@@ -200,6 +202,7 @@ Partial Public Class frmPrincipal
                             frmMensajesVersiones.ShowDialog()
                             frmMensajesVersiones.Dispose()
                             Me.Close()
+                            Exit Sub
                         End If
 
                         Menu7Opcion3.Enabled = False
@@ -298,6 +301,7 @@ Partial Public Class frmPrincipal
                                 FREE_LOCAL = 1
                             Else
                                 Me.Close()
+                                Exit Sub
                             End If
                         End If
                     Else

@@ -64,7 +64,18 @@ Public Class PruebasLicencia
                                                       e.Cancel = True
                                                   End Sub
         Dim abiertas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        ' Si Form1_Load siguiera tras cerrar, llegaría al aviso del .hps y a la ventana de inicio.
+        Dim enLoad As Boolean = True
+        Dim inicial As Boolean = False
+        CuandoSeAbra(Function(f) enLoad AndAlso f.Text = frm0Etiquetas(80), Sub(f) f.Close())
+        CuandoSeAbra(Function(f) enLoad AndAlso f.Name = "frmInicial", Sub(f)
+                                                                          inicial = True
+                                                                          CType(f, frmInicial).RadioButton1.Checked = True
+                                                                          Clic(f, "Button1_Click")
+                                                                      End Sub)
         Try
+            ' con la ventana de inicio activada (quinta línea de hps.ini)
+            ConfiguracionInicial("1")
             Registrar(ventana, clave)
             Sql("update hps.licenciafree_esp set freeactiva=0 where claveFREE='" & clave & "'")
             For Each f As Form In abiertas
@@ -72,18 +83,18 @@ Public Class PruebasLicencia
             Next
             FREE_VALIDA = 0
 
-            ' al arrancar con ESTADO guardado (Timer2, con el aviso 16 abierto como en Form1_Load)
+            ' al arrancar con ESTADO guardado: Form1_Load abre el aviso 16 y Timer2 valida
             Dim avisos As Integer = 0
-            CuandoSeAbra(Function(f) f.Text = frm27Etiquetas(76), Sub(f) Invocar(ventana, "Timer2_Tick", ventana, EventArgs.Empty))
             CuandoSeAbra(Function(f) f.Text = frm27Etiquetas(6), Sub(f)
                                                                      avisos += 1
                                                                      Clic(f, "Button1_Click")
                                                                  End Sub)
-            PonerCampo(ventana, "intentosVALIDACION", 0)
-            parametro1Formulario = 16
-            BradaVio.My.MyProject.Forms.frmMensajesVersiones.ShowDialog()
+            Invocar(ventana, "Form1_Load", ventana, EventArgs.Empty)
+            enLoad = False
             Assert.Equal(1, avisos)
-            Assert.Equal(CloseReason.UserClosing, Assert.Single(cierres))
+            ' Timer2 y Form1_Load cierran el programa, sin ofrecer la ventana de inicio
+            Assert.Equal({CloseReason.UserClosing, CloseReason.UserClosing}, cierres.ToArray())
+            Assert.False(inicial)
 
             ' en el registro de segundo plano (Timer1)
             cierres.Clear()
@@ -97,11 +108,17 @@ Public Class PruebasLicencia
             Assert.Equal(CloseReason.ApplicationExitCall, Assert.Single(cierres))
             Assert.Equal(0, FREE_VALIDA)
         Finally
+            enLoad = False
             For Each f As Form In abiertas
                 RemoveHandler f.FormClosing, noCerrar
             Next
             Sql("delete from hps.licenciafree_esp where claveFREE='" & clave & "'")
             ConfiguracionInicial()
+            ' Form1_Load dejado a medias (carpeta de trabajo...): el programa arranca otra vez
+            CuandoSeAbra(Function(f) f.Text = frm0Etiquetas(80), Sub(f) f.Close())
+            Invocar(ventana, "Form1_Load", ventana, EventArgs.Empty)
+            ventana.Timer1.Enabled = False
+            ventana.Timer2.Enabled = False
         End Try
     End Sub
 

@@ -383,18 +383,44 @@ Public Class PruebasPedidos
                                                         Clic(ini, "Button1_Click")
                                                     End Sub)
                      End Sub
-        ' al arrancar: el asistente; en el paso 1, Atrás; otra vez en el inicio: el editor
+        ' al arrancar: el asistente; en el paso 1, Atrás; otra vez el asistente, una foto y Siguiente;
+        ' en el paso 2 (la tela), Atrás; en el paso 1, Atrás; otra vez en el inicio: el editor
+        Dim tela As Boolean = False
+        Dim alVolver As Action(Of Form) = Sub(p)
+                                              CuandoSeAbra("frmAsistentePaso20", Sub(t)
+                                                                                     tela = seguirConAsistente
+                                                                                     CuandoSeAbra("frmAsistentePaso1", Sub(p1)
+                                                                                                                           inicio(False, Nothing)
+                                                                                                                           Clic(p1, "Button3_Click")
+                                                                                                                       End Sub)
+                                                                                     Clic(t, "Button3_Click")
+                                                                                 End Sub)
+                                              CType(p, frmAsistentePaso1).TextBox1.Text = Path.Combine(Path.GetTempPath(), "bradavio-foto-prueba.jpg")
+                                              Clic(p, "Button2_Click")
+                                          End Sub
         inicio(True, Sub() CuandoSeAbra("frmAsistentePaso1", Sub(p)
-                                                                 inicio(False, Nothing)
+                                                                 inicio(True, Sub() CuandoSeAbra("frmAsistentePaso1", alVolver))
                                                                  Clic(p, "Button3_Click")
                                                              End Sub))
         ' la línea de órdenes del ejecutor de pruebas no nombra un .hps: el programa lo avisa
         CuandoSeAbra(Function(f) f.Text = frm0Etiquetas(80), Sub(f) f.Close())
+        ' un cierre del programa (Application.Exit) se cuenta y se anula: la ventana sigue abierta
+        Dim salidas As Integer = 0
+        Dim noSalir As FormClosingEventHandler = Sub(s, e)
+                                                     If e.CloseReason = CloseReason.ApplicationExitCall Then salidas += 1 : e.Cancel = True
+                                                 End Sub
+        Dim abiertas As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        For Each f As Form In abiertas
+            AddHandler f.FormClosing, noSalir
+        Next
         Dim habilitada As Boolean
         Try
             Invocar(ventana, "Form1_Load", ventana, EventArgs.Empty)
             habilitada = ventana.Enabled
         Finally
+            For Each f As Form In abiertas
+                RemoveHandler f.FormClosing, noSalir
+            Next
             ventana.Timer1.Enabled = False
             ventana.Timer2.Enabled = False
             ConfiguracionInicial()
@@ -404,6 +430,9 @@ Public Class PruebasPedidos
             ventana.Enabled = True
         End Try
 
+        ' el paso 1 mostrado otra vez no cierra el programa al ocultarse: se llega a la tela
+        Assert.True(tela)
+        Assert.Equal(0, salidas)
         Assert.Equal(1, parametro1Formulario)
         Assert.True(habilitada)
     End Sub
