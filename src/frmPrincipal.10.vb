@@ -366,7 +366,7 @@ Partial Public Class frmPrincipal
                 barraH.Value = (PCvisibleX * diferencia)
             End If
 
-            x = TCvisiblesX / numero_cuadrosX
+            x = TCvisiblesX / numero_cuadrosX * 100
         End If
 
         If numero_cuadrosY * diferencia <= lienzo.Height Then
@@ -381,7 +381,7 @@ Partial Public Class frmPrincipal
             Else
                 barraV.Value = barraV.Maximum
             End If
-            y = TCvisiblesY / numero_cuadrosY
+            y = TCvisiblesY / numero_cuadrosY * 100
         End If
 
         barraH.SmallChange = Convert.ToInt32((lienzo.Width * x) / 100)

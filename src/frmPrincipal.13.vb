@@ -289,10 +289,10 @@ Partial Public Class frmPrincipal
             Picture1.BackColor = Color.FromArgb(coloresImagenCargada(x).colorCargado.R, coloresImagenCargada(x).colorCargado.G, coloresImagenCargada(x).colorCargado.B)
             pincelColor = New SolidBrush(Color.FromArgb(coloresImagenCargada(x).colorCargado.R, coloresImagenCargada(x).colorCargado.G, coloresImagenCargada(x).colorCargado.B))
             ' The swatch is 20 x 20 at bordeDerechoImpresion. The name is drawn 30 units to its
-            ' right and the index 200 units to its right.
+            ' right and the thread code 200 units to its right.
             graficopasado.FillRectangle(pincelColor, bordeDerechoImpresion, 25 * fila, 20, 20)
             graficopasado.DrawString(coloresImagenCargada(x).colorCargado.nombreColor, New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 30, 25 * fila)
-            graficopasado.DrawString(CStr(coloresImagenCargada(x).colorCargado.indiceColor), New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 200, 25 * fila)
+            graficopasado.DrawString(CStr(coloresImagenCargada(x).colorCargado.codigoPANDA), New System.Drawing.Font("Lucida Sans", 10, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(2, Byte)), Brushes.Black, bordeDerechoImpresion + 200, 25 * fila)
             Picture1 = Nothing
             fila = fila + 1
         Next

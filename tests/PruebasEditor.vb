@@ -271,6 +271,11 @@ Public Class PruebasEditor
         v.barraH.Value = v.barraH.Maximum \ 2
         Invocar(v, "barraH_Scroll", v.barraH, New ScrollEventArgs(ScrollEventType.ThumbPosition, v.barraH.Value))
         Assert.True(v.PCvisibleX > 1)
+        ' un clic en la flecha de la barra mueve una parte de la vista, no una fracción de celda
+        Dim primera As Integer = v.PCvisibleX
+        v.barraH.Value += v.barraH.SmallChange
+        Invocar(v, "barraH_Scroll", v.barraH, New ScrollEventArgs(ScrollEventType.SmallIncrement, v.barraH.Value))
+        Assert.True(v.PCvisibleX - primera > 1)
 
         v.Menu5Opcion1.PerformClick()
         Assert.Equal({0, 0}, {v.MostrarTodaRejilla, If(v.Menu5Opcion1.Checked, 1, 0)})

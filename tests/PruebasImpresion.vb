@@ -11,10 +11,18 @@ Public Class PruebasImpresion
         Dim ini As String = Path.Combine(CarpetaConfiguracion(), "hps.ini")
         File.WriteAllLines(ini, {"1", "1", "x", "ySm6RDNeA8s=", "0"})
 
-        pintarColoresPDF = False
-        Using formulario As New frmConfPDFS
-            Clic(formulario, "Button1_Click")
-        End Using
+        ' Archivo ▸ Opciones: la primera opción da las páginas con el color del hilo, la segunda las de códigos
+        Dim etiquetas As String() = Nothing
+        pintarColoresPDF = True
+        CuandoSeAbra("frmConfPDFS", Sub(f)
+                                        Dim conf As frmConfPDFS = CType(f, frmConfPDFS)
+                                        etiquetas = {conf.RadioButton1.Text, conf.RadioButton2.Text}
+                                        Clic(conf, "RadioButton2_Click")
+                                        Clic(conf, "Button1_Click")
+                                    End Sub)
+        Clic(Principal(), "Menu1Opcion83_Click")
+        Assert.Equal({"Colores del hilo", "Sólo símbolos"}, etiquetas)
+        Assert.False(pintarColoresPDF)
         Assert.Equal("2", File.ReadAllLines(ini)(1))
 
         pintarColoresPDF = True
@@ -120,6 +128,22 @@ Public Class PruebasImpresion
         Assert.Equal(colorHilo, CType(picturesPaginasImprimir(3).Image, Bitmap).GetPixel(celda.X, celda.Y).ToArgb())
         Assert.Equal(Color.White.ToArgb(), CType(picturesPaginasImprimirCodigos(3).Image, Bitmap).GetPixel(celda.X, celda.Y).ToArgb())
         Assert.False(MismaImagen(conColores, conCodigos))
+
+        ' la lista de colores da el código del hilo, como las páginas de códigos, y no su posición en la tabla
+        Dim usado As Integer = ColorSeleccionado.indiceColor
+        Dim codigo As String = coloresImagenCargada(usado).colorCargado.codigoPANDA
+        Dim lista As Bitmap = CType(picturesPaginasImprimir(2).Image.Clone(), Bitmap)
+        Try
+            coloresImagenCargada(usado).colorCargado.indiceColor = usado + 100
+            ImprimirHojas(True)
+            Assert.True(MismaImagen(lista, CType(picturesPaginasImprimir(2).Image, Bitmap)))
+            coloresImagenCargada(usado).colorCargado.codigoPANDA = codigo & "9"
+            ImprimirHojas(True)
+            Assert.False(MismaImagen(lista, CType(picturesPaginasImprimir(2).Image, Bitmap)))
+        Finally
+            coloresImagenCargada(usado).colorCargado.indiceColor = usado
+            coloresImagenCargada(usado).colorCargado.codigoPANDA = codigo
+        End Try
     End Sub
 
     <Fact>
