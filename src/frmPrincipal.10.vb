@@ -363,7 +363,7 @@ Partial Public Class frmPrincipal
             If (PCvisibleX * diferencia) > barraH.Maximum Then
                 barraH.Value = barraH.Maximum
             Else
-                barraH.Value = (PCvisibleX * diferencia)
+                barraH.Value = ((PCvisibleX) - 1) * diferencia
             End If
 
             x = TCvisiblesX / numero_cuadrosX * 100

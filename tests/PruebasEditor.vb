@@ -285,6 +285,14 @@ Public Class PruebasEditor
         Assert.True(v.mostrarSimbolo And Not v.mostrarColores)
         v.Menu5Opcion41.PerformClick()
         Assert.True(v.mostrarColores And Not v.mostrarSimbolo)
+        ' tras el zoom máximo la posición de la barra se lee como la primera columna visible: derecha e izquierda vuelven a ella
+        v.Menu5Opcion5.PerformClick()
+        Dim inicio As Integer = v.PCvisibleX
+        For Each paso As Integer In {v.barraH.SmallChange, -v.barraH.SmallChange}
+            v.barraH.Value += paso
+            Invocar(v, "barraH_Scroll", v.barraH, New ScrollEventArgs(ScrollEventType.SmallIncrement, v.barraH.Value))
+        Next
+        Assert.Equal(inicio, v.PCvisibleX)
 
         ' el inspector de celdas describe la celda bajo el puntero
         v.cbInspectorCeldas.Checked = True
