@@ -104,11 +104,13 @@ Public Class frmCambiarDimensionesdelLienzo
                 tbNuevaX.Text = ""
                 errorprovider1.Clear()
                 errorEntradaX = False
+                tbNuevaX.Focus()
             End If
             If (errorEntradaY = True) Then
                 tbNuevaY.Text = ""
                 errorprovider2.Clear()
                 errorEntradaY = False
+                tbNuevaY.Focus()
             End If
 
             If (errorEntradaX = True) Then
