@@ -161,12 +161,20 @@ Partial Public Class frmColoresdeImagen
                 Else
                     t = Brushes.White
                 End If
-                g.DrawString(coloresImagenCargada(index).colorCargado.codigoPANDA, New Font("Lucida sans", 9, FontStyle.Regular, GraphicsUnit.Point, CType(1, Byte)), t, 0, 0)
+                Using f9 As New Font("Lucida sans", 9, FontStyle.Regular, GraphicsUnit.Point, CType(1, Byte))
+                    g.DrawString(coloresImagenCargada(index).colorCargado.codigoPANDA, f9, t, 0, 0)
+                End Using
 
                 ' The stitch count goes at x = 20, to the right of the code written at x = 0.
-                g.DrawString("(" & coloresImagenCargada(index).numerodepuntos & ")", New Font("Lucida sans", 7, FontStyle.Regular, GraphicsUnit.Point, CType(1, Byte)), t, 20, 1)
+                Using f7 As New Font("Lucida sans", 7, FontStyle.Regular, GraphicsUnit.Point, CType(1, Byte))
+                    g.DrawString("(" & coloresImagenCargada(index).numerodepuntos & ")", f7, t, 20, 1)
+                End Using
                 sumaPuntos = sumaPuntos + coloresImagenCargada(index).numerodepuntos
                 ArrayPicturesColoresImagenCargada(indice).pbColor.Image = bm.Clone
+                g.Dispose()
+                p.Dispose()
+                b.Dispose()
+                bm.Dispose()
                 grupo.Controls.Add(ArrayPicturesColoresImagenCargada(indice).pbColor)
                 indice = indice + 1
             End If
@@ -208,7 +216,7 @@ Partial Public Class frmColoresdeImagen
         pb.BackColor = Color.Bisque
 
         ' -1 means nothing was selected before, so there is no earlier box to restore.
-        If indiceAnteriorColorPrincipalSeleccionado = -1 Then
+        If indiceAnteriorColorPrincipalSeleccionado = -1 Or indiceAnteriorColorPrincipalSeleccionado = CInt(pb.Name) Then
         Else
 
             ArrayPicturesColoresImagenCargada(indiceAnteriorColorPrincipalSeleccionado).pbColor.BorderStyle = BorderStyle.None
