@@ -323,7 +323,7 @@ Public Class frmMensajesVersiones
     Private Sub client_ProgressChanged(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs)
         Dim megaBytesRecibidos As Decimal = Double.Parse(e.BytesReceived.ToString())
         Dim megaBytesTotales As Decimal = Double.Parse(e.TotalBytesToReceive.ToString())
-        Dim PorcentajeDecimal As Double = megaBytesRecibidos / megaBytesTotales * 100
+        Dim PorcentajeDecimal As Double = If(megaBytesTotales > 0, megaBytesRecibidos / megaBytesTotales * 100, 0)
 
 
         Label1.Text = frm27Etiquetas(87) & " " & Decimal.Round(e.ProgressPercentage, 2) & " %"
@@ -337,6 +337,16 @@ Public Class frmMensajesVersiones
         ProgressBar1.Value = Integer.Parse(Math.Truncate(PorcentajeDecimal).ToString())
 
     End Sub
+    Private Sub client_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
+            If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message, Me.Text)
+            ProgressBar1.Visible = False
+            Button1.Visible = True
+            Me.ControlBox = True
+            Return
+        End If
+        client_DownloadCompleted()
+    End Sub
     Private Sub client_DownloadCompleted()
 
         Process.Start(carpetaDescargas & "\" & frm27Etiquetas(88) & parametro2FormularioCadena & ".exe")
@@ -349,7 +359,7 @@ Public Class frmMensajesVersiones
 
 
         AddHandler client.DownloadProgressChanged, AddressOf client_ProgressChanged
-        AddHandler client.DownloadFileCompleted, AddressOf client_DownloadCompleted
+        AddHandler client.DownloadFileCompleted, AddressOf client_DownloadFileCompleted
 
         carpetaDescargas = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
 
