@@ -88,14 +88,14 @@ Public Class frmNuevoLienzo
                 tbNuevaX.Text = ""
                 errorprovider1.Clear()
                 errorEntradaX = False
+                tbNuevaX.Focus()
             End If
             If errorEntradaY Then
                 tbNuevaY.Text = ""
                 errorprovider2.Clear()
                 errorEntradaY = False
+                tbNuevaY.Focus()
             End If
-            If errorEntradaX Then tbNuevaX.Focus()
-            If errorEntradaY Then tbNuevaY.Focus()
         Else
             frmPrincipal.MostrarTodaRejilla = 1
             frmPrincipal.Menu5Opcion2.Checked = True
