@@ -68,8 +68,8 @@ Public Class frmNumeroColoresMaximo
   Private Sub btnContinuar_Click(sender As System.Object, e As System.EventArgs) Handles btnContinuar.Click
     Dim archivoNombre, Texto() As String
 
-    ' An empty box saves nothing and leaves the form open.
-    If txtNumeroMaximo.Text <> "" Then
+    ' An empty box, or one that failed validation, saves nothing and leaves the form open.
+    If txtNumeroMaximo.Text <> "" And Not errorEntrada Then
 
       archivoNombre = AppDomain.CurrentDomain.BaseDirectory & "configuracion\hps.ini"
 
