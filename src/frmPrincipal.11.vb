@@ -27,9 +27,6 @@ Partial Public Class frmPrincipal
     ''' que indica 0 = NO HA HABIDO ERROR, 1 = HA HABIDO ERROR
     ''' </param>
     Public Sub realizar_carga(ByRef errorParametro As Boolean, ByVal bandera As Integer, ByVal procedencia As Integer)
-        ' The canvas stays disabled during the scan and is enabled again at the end of a
-        ' completed load.
-        Me.lienzo.Enabled = False
         ' Clearing the bitmap here makes the block at 156 load the file when bandera is not 0.
         ' The bandera 0 path has already loaded it for the size checks.
         TempBitmap = Nothing
@@ -39,7 +36,6 @@ Partial Public Class frmPrincipal
         Dim cargar__imagen As Boolean = True
         Dim num_dibujando_tplX, num_dibujando_BPX, num_dibujando_LGX As Integer
         Dim num_dibujando_tplY, num_dibujando_BPY, num_dibujando_LGY As Integer
-        Dim brocha42 As Brush
 
         If bandera = 0 Then
             ' le damos nombre a la ventana en la barra de título si se cargó con éxito
@@ -64,6 +60,8 @@ Partial Public Class frmPrincipal
                 frmAviso2.Dispose() ' liberamos recursos
                 If parametro4Formulario = 0 Then
                     cargar__imagen = False
+                    errorParametro = True
+                    TempBitmap.Dispose()
                 Else
                     cargar__imagen = False
                     If ACTIVAR_OPCIONES_PROFESIONAL = True Then
@@ -73,6 +71,7 @@ Partial Public Class frmPrincipal
                         frmManipuladorImagenes.ShowDialog()
                         frmManipuladorImagenes.Dispose()
                     End If
+                    TempBitmap.Dispose()
                     If accionDespuesManipular = 2 Then
                         ' vamos a cargar la imagen original, cargamos la imagen manipulada temporal
                         cargaImagenManipulada()
@@ -97,6 +96,7 @@ Partial Public Class frmPrincipal
                             frmManipuladorImagenes.ShowDialog()
                             frmManipuladorImagenes.Dispose()
                         End If
+                        TempBitmap.Dispose()
                         If accionDespuesManipular = 2 Then
                             ' vamos a cargar la imagen manupuladaTemporal
                             cargaImagenManipulada()
@@ -104,6 +104,7 @@ Partial Public Class frmPrincipal
                     Else
                         cargar__imagen = False
                         errorParametro = True
+                        TempBitmap.Dispose()
                     End If
                 Else
                     cargar__imagen = True
@@ -128,6 +129,9 @@ Partial Public Class frmPrincipal
                 TempBitmap = New Bitmap(NombreArchivoACargar.Replace("\"c, IO.Path.DirectorySeparatorChar)) ' le indicamos que cargue una imagen
                 imagen_cargada = True
             End If
+            ' The canvas stays disabled during the scan and is enabled again at the end of a
+            ' completed load.
+            Me.lienzo.Enabled = False
             ' Each pixel becomes one grid cell, so the grid is exactly the picture size.
             numero_cuadrosX = Me.TempBitmap.Width
             numero_cuadrosY = Me.TempBitmap.Height
@@ -182,7 +186,6 @@ Partial Public Class frmPrincipal
                 For num_dibujando_tplY = 1 To numero_cuadrosY
                     ' localiza el color
                     colori = TempBitmap.GetPixel(num_dibujando_tplX - 1, num_dibujando_tplY - 1)
-                    brocha42 = New SolidBrush(colori)
                     ' posiciona el vector hacia delante que contiene el indice del color IndiceColorImagenCargada
                     ' que tiene una longitud máxima hasta donde tiene colores el programa
                     estarepetido = esta_color(colori.R, colori.G, colori.B,
