@@ -87,6 +87,7 @@ Partial Public Class frmPrincipal
                 colorfigura = Color.FromArgb(PanelPrincipal(a, b).cuadroColor.colorFiguraR, PanelPrincipal(a, b).cuadroColor.colorFiguraG, PanelPrincipal(a, b).cuadroColor.colorFiguraB)
                 figuras = New SolidBrush(colorfondo)
                 graficopasado.FillRectangle(figuras, xi, yi, aumento, aumento)
+                figuras.Dispose()
                 ' Type 8 cells show only the background fill. Codes with no Case below (15 to 18,
                 ' above 19) also leave just the background.
                 If PanelPrincipal(a, b).tipo_figura <> 8 Then
@@ -193,9 +194,11 @@ Partial Public Class frmPrincipal
                             Dim pa4 As New Point(xi, yi + aumento)
                             Dim pa5 As New Point(xi, yi + aumento - (aumento / 10))
                             Dim pa6 As New Point(xi + aumento - (aumento / 10), yi)
-                            graficopasado.FillPolygon(figuras, puntos)
+                            Dim puntos2() As Point = {pa1, pa2, pa3, pa4, pa5, pa6}
+                            graficopasado.FillPolygon(figuras, puntos2)
 
                     End Select
+                    figuras.Dispose()
                 End If
             Next b
         Next a
@@ -205,6 +208,7 @@ Partial Public Class frmPrincipal
         Else
             esa = 8
         End If
+        Dim fuente As New Font("Lucida Sans", esa, FontStyle.Regular, GraphicsUnit.Pixel, 1)
         If cambio1 = False Then
             For b = 1 To numero_cuadrosY
                 xi = 297.36 - d2
@@ -216,7 +220,7 @@ Partial Public Class frmPrincipal
                     ' Colour and width are set again each time, because the red marker step leaves
                     ' the pen red.
                     graficopasado.DrawLine(pluma, 297 - d2, (b * aumento) + margenY, 297 + d2, (b * aumento) + margenY)
-                    graficopasado.DrawString((10 * b) / 10, New Font("Lucida Sans", esa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, 297 - d2 - 20, ((b * aumento) + margenY) - 1)
+                    graficopasado.DrawString((10 * b) / 10, fuente, Brushes.Brown, 297 - d2 - 20, ((b * aumento) + margenY) - 1)
                 End If
                 ' Drawn after the black line, so on rows that are multiples of both 10 and 55
                 ' (110, 220 …) the red line shows.
@@ -236,7 +240,7 @@ Partial Public Class frmPrincipal
                     pluma.Width = 1
                     pluma.Color = Color.Black
                     graficopasado.DrawLine(pluma, xi, margenY, xi, (numero_cuadrosY * aumento) + margenY)
-                    graficopasado.DrawString(a, New Font("Lucida Sans", esa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, xi - 5, margenY - 10)
+                    graficopasado.DrawString(a, fuente, Brushes.Brown, xi - 5, margenY - 10)
                 End If
                 ' Column markers repeat every 40, row markers every 55.
                 If a Mod 40 = 0 Then
@@ -258,7 +262,7 @@ Partial Public Class frmPrincipal
                     pluma.Width = 1
                     pluma.Color = Color.Black
                     graficopasado.DrawLine(pluma, 297 - d2, (a * aumento) + margenY, 297 + d2, (a * aumento) + margenY)
-                    graficopasado.DrawString(a, New Font("Lucida Sans", esa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, 297 - d2 - 20, (a * aumento) + margenY)
+                    graficopasado.DrawString(a, fuente, Brushes.Brown, 297 - d2 - 20, (a * aumento) + margenY)
                 End If
                 If a Mod 40 = 0 Then
                     pluma.Width = 1
@@ -279,7 +283,7 @@ Partial Public Class frmPrincipal
                     pluma.Width = 1
                     pluma.Color = Color.Black
                     graficopasado.DrawLine(pluma, xi, margenY, xi, (numero_cuadrosX * aumento) + margenY)
-                    graficopasado.DrawString(numero_cuadrosY - b, New Font("Lucida Sans", esa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, xi - 5, margenY - 10)
+                    graficopasado.DrawString(numero_cuadrosY - b, fuente, Brushes.Brown, xi - 5, margenY - 10)
                 End If
                 If (numero_cuadrosY - b) Mod 55 = 0 Then
                     pluma.Width = 1
@@ -291,5 +295,7 @@ Partial Public Class frmPrincipal
             ' numero_cuadrosY above.
             graficopasado.DrawLine(pluma, 297 - d2, margenY, 297 - d2, (numero_cuadrosX * aumento) + margenY)
         End If
+        fuente.Dispose()
+        pluma.Dispose()
     End Sub
 End Class
