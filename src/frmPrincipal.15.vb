@@ -91,6 +91,7 @@ Partial Public Class frmPrincipal
                 colorFiguraPropia = Color.FromArgb(PanelPrincipal(m_real, n_real).cuadroColor.colorFiguraR, PanelPrincipal(m_real, n_real).cuadroColor.colorFiguraG, PanelPrincipal(m_real, n_real).cuadroColor.colorFiguraB)
                 cuadro = New SolidBrush(colorPropio)
                 graficopasado.FillRectangle(cuadro, x_real, y_real, i, i)
+                cuadro.Dispose()
 
                 ' Code 8 keeps only the background. Code 0 and any code without a case below also
                 ' show only the background.
@@ -201,6 +202,7 @@ Partial Public Class frmPrincipal
                             Ipoints = New Point() {point7, point8, point9, point10, point11, point12}
                             graficopasado.FillPolygon(cuadro, Ipoints)
                     End Select
+                    cuadro.Dispose()
                 End If
             Next n_real
         Next m_real
@@ -212,6 +214,7 @@ Partial Public Class frmPrincipal
         Else
             tarifa = 8
         End If
+        Dim fuente As New Font("Lucida Sans", tarifa, FontStyle.Regular, GraphicsUnit.Pixel, 1)
 
 
         If porY = False Then
@@ -225,7 +228,7 @@ Partial Public Class frmPrincipal
                     pen.Width = 1
                     pen.Color = Color.Black
                     graficopasado.DrawLine(pen, 413 - miscelaneo, n_real * i + margenY, 413 + miscelaneo, n_real * i + margenY)
-                    graficopasado.DrawString(CStr(10 * n_real / 10), New Font("Lucida Sans", tarifa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, 413 - miscelaneo - 20, n_real * i + margenY - 1)
+                    graficopasado.DrawString(CStr(10 * n_real / 10), fuente, Brushes.Brown, 413 - miscelaneo - 20, n_real * i + margenY - 1)
                 End If
                 If n_real Mod 55 = 0 Then
                     pen.Width = 1
@@ -247,7 +250,7 @@ Partial Public Class frmPrincipal
                     pen.Width = 1
                     pen.Color = Color.Black
                     graficopasado.DrawLine(pen, x_real, margenY, x_real, numero_cuadrosY * i + margenY)
-                    graficopasado.DrawString(CStr(m_real), New Font("Lucida Sans", tarifa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, x_real - 5, margenY - 10)
+                    graficopasado.DrawString(CStr(m_real), fuente, Brushes.Brown, x_real - 5, margenY - 10)
                 End If
                 If m_real Mod 40 = 0 Then
                     pen.Width = 1
@@ -266,7 +269,7 @@ Partial Public Class frmPrincipal
                     pen.Width = 1
                     pen.Color = Color.Black
                     graficopasado.DrawLine(pen, 413 - miscelaneo, n_real * i + margenY, 413 + miscelaneo, n_real * i + margenY)
-                    graficopasado.DrawString(CStr(n_real), New Font("Lucida Sans", tarifa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, 413 - miscelaneo - 20, n_real * i + margenY)
+                    graficopasado.DrawString(CStr(n_real), fuente, Brushes.Brown, 413 - miscelaneo - 20, n_real * i + margenY)
                 End If
                 ' The 40 and 55 intervals are swapped from the unrotated branch, so red markers
                 ' still fall every 40 source columns and every 55 source rows.
@@ -288,7 +291,7 @@ Partial Public Class frmPrincipal
                     pen.Width = 1
                     pen.Color = Color.Black
                     graficopasado.DrawLine(pen, x_real, margenY, x_real, numero_cuadrosX * i + margenY)
-                    graficopasado.DrawString(CStr(numero_cuadrosY - m_real), New Font("Lucida Sans", tarifa, FontStyle.Regular, GraphicsUnit.Pixel, 1), Brushes.Brown, x_real - 5, margenY - 10)
+                    graficopasado.DrawString(CStr(numero_cuadrosY - m_real), fuente, Brushes.Brown, x_real - 5, margenY - 10)
                 End If
                 If (numero_cuadrosY - m_real) Mod 55 = 0 Then
                     pen.Width = 1
@@ -300,6 +303,8 @@ Partial Public Class frmPrincipal
             graficopasado.DrawLine(pen, 413 - miscelaneo, margenY, 413 - miscelaneo, (numero_cuadrosX * i) + margenY)
 
         End If
+        fuente.Dispose()
+        pen.Dispose()
 
     End Sub
 
