@@ -33,6 +33,8 @@ Partial Public Class frmPrincipal
                 VolcarPanelAjustesAlPanelPrincipal(numero_cuadrosX, numero_cuadrosY)
                 ' An accepted adjustment resets the zoom to 2 pixels per cell.
                 diferencia = 2
+                If Glienzo IsNot Nothing Then Glienzo.Dispose()
+                If Blienzo IsNot Nothing Then Blienzo.Dispose()
                 Blienzo = Nothing
                 Glienzo = Nothing
                 Bbuffer = Nothing
@@ -47,7 +49,9 @@ Partial Public Class frmPrincipal
                 pinta_PanelPrincipal()
                 ' The control is given a clone, so later drawing on Blienzo does not change what
                 ' is shown until it is assigned again.
+                Dim imagenAnterior As Image = lienzo.Image
                 lienzo.Image = Blienzo.Clone
+                If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
             Else
                 ' On rejection, all NUMERO_COLORES entries are restored from the auxiliary table,
                 ' field by field, along with the saved count.
@@ -178,7 +182,12 @@ Partial Public Class frmPrincipal
         ' switched off.
         diferencia = 50
         MostrarTodaRejilla = 0
+        MostrarRejillaRoja = 0
+        tamanoRejillaRoja = 0
         Menu5Opcion2.Checked = False
+        Menu5Opcion3.Checked = False
+        Menu5Opcion2.Enabled = False
+        Menu5Opcion3.Enabled = False
         Menu5Opcion1.Checked = False
         tamanoSimbolo = 20
         Glienzo.Clear(Color.Transparent)
