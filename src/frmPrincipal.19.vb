@@ -115,6 +115,8 @@ Partial Public Class frmPrincipal
         If lienzo.Width > 0 And lienzo.Height > 0 Then
             ' A bitmap's size is fixed when it is created, so each resize needs a new one, with
             ' Glienzo drawing into it.
+            If Glienzo IsNot Nothing Then Glienzo.Dispose()
+            If Blienzo IsNot Nothing Then Blienzo.Dispose()
             Blienzo = New Bitmap(lienzo.Width, lienzo.Height)
             Glienzo = Graphics.FromImage(Blienzo)
             Glienzo.Clear(Color.Transparent)
@@ -152,6 +154,8 @@ Partial Public Class frmPrincipal
         frmSimulacion.ShowDialog()
         frmSimulacion.Dispose()
 
+        If Glienzo IsNot Nothing Then Glienzo.Dispose()
+        If Blienzo IsNot Nothing Then Blienzo.Dispose()
         Blienzo = Nothing
         Glienzo = Nothing
 
@@ -239,11 +243,11 @@ Partial Public Class frmPrincipal
                     Try
                         NombreArchivoACargar = .FileName
                         Dim extension As String
-                        ' The check uses the last three characters, compared case-sensitively. A
-                        ' name ending in ".PED" is rejected.
+                        ' The check uses the last three characters, compared ignoring case. A
+                        ' name ending in ".PED" is accepted.
                         extension = .FileName.Substring(.FileName.Length - 3, 3)
 
-                        If extension <> "ped" Then
+                        If Not String.Equals(extension, "ped", StringComparison.OrdinalIgnoreCase) Then
                             MsgBox(frm0Etiquetas(79), MsgBoxStyle.Exclamation, frm0Etiquetas(80))
                         Else
                             imagen_cargada = True
@@ -313,8 +317,12 @@ Partial Public Class frmPrincipal
         smtp.Port = 25
         smtp.EnableSsl = False
         smtp.Credentials = New System.Net.NetworkCredential("usuario_smtp", "SMTP_PASSWORD_PLACEHOLDER")
-        smtp.Send(correo)
-        MessageBox.Show(frm0Etiquetas(108), frm0Etiquetas(109), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Try
+            smtp.Send(correo)
+            MessageBox.Show(frm0Etiquetas(108), frm0Etiquetas(109), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
 
     End Sub
 
