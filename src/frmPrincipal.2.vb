@@ -100,7 +100,7 @@ Partial Public Class frmPrincipal
 
             ' -1 means no palette colour has been picked yet, so there is no earlier border to
             ' reset.
-            If (indiceAnteriorColorPrincipalSeleccionado <> -1) Then
+            If (indiceAnteriorColorPrincipalSeleccionado <> -1 AndAlso indiceAnteriorColorPrincipalSeleccionado <> indicePic) Then
                 ColoresPrincipales(indiceAnteriorColorPrincipalSeleccionado).pbColor.BorderStyle = BorderStyle.FixedSingle
             End If
 
