@@ -286,6 +286,9 @@ Partial Public Class frmPrincipal
                 CiudadRegistro = resul1.Substring(0, resul1.Length - 3)
             End If
         Next
+        SR.Close()
+        resp.Close()
+        rep.Close()
     End Sub
 
     Private Sub frmPrincipal_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
