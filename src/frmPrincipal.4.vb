@@ -27,22 +27,27 @@ Partial Public Class frmPrincipal
 
         Dim cultureList As CultureInfo() = CultureInfo.GetCultures(CultureTypes.SpecificCultures)
 
-        Dim key As RegistryKey
-        Dim key2 As RegistryKey
+        Dim key As RegistryKey = Nothing
+        Dim key2 As RegistryKey = Nothing
         Dim ClasesRoot As RegistryKey
         Dim ClasesRoot2 As RegistryKey
 
-        ClasesRoot = Registry.ClassesRoot
-        key = ClasesRoot.CreateSubKey("hps_autofile\Shell\open\command", RegistryKeyPermissionCheck.ReadWriteSubTree)
-        ClasesRoot.SetValue("hps_autofile\Shell\open\command", """C:\Program Files (x86)\BradaVio\BradaVio.exe"" ""%1""")
-
-        ClasesRoot2 = Registry.ClassesRoot
-        key2 = ClasesRoot.CreateSubKey("Software\Classes\.hps\DefaultIcon", RegistryKeyPermissionCheck.ReadWriteSubTree)
-        ClasesRoot2.SetValue("Software\Classes\.hps\DefaultIcon", "C:\Program Files (x86)\BradaVio\BradaVio.exe")
-
         carpetaTrabajo = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\BradaVio\BradaVio.exe"
 
-        key.SetValue("DefaultIcon", carpetaTrabajo)
+        Try
+            ClasesRoot = Registry.ClassesRoot
+            key = ClasesRoot.CreateSubKey("hps_autofile\Shell\open\command", RegistryKeyPermissionCheck.ReadWriteSubTree)
+            key.SetValue("", """C:\Program Files (x86)\BradaVio\BradaVio.exe"" ""%1""")
+
+            ClasesRoot2 = Registry.ClassesRoot
+            key2 = ClasesRoot2.CreateSubKey("hps_autofile\DefaultIcon", RegistryKeyPermissionCheck.ReadWriteSubTree)
+            key2.SetValue("", carpetaTrabajo)
+        Catch ex As UnauthorizedAccessException
+        Catch ex As System.Security.SecurityException
+        Finally
+            If key IsNot Nothing Then key.Close()
+            If key2 IsNot Nothing Then key2.Close()
+        End Try
 
         IDIOMA_APLICACION = "spanish"
 
@@ -577,7 +582,7 @@ Partial Public Class frmPrincipal
         carpetaTrabajo = carpetaTrabajo & "\BradaVio\" & frm0Etiquetas(102)
 
 
-        Dim cad1(100) As Char
+        Dim cad1(2 * Len(carpetaTrabajo) + 1) As Char
 
         Dim aux As String
         Dim tamano As Integer
@@ -606,8 +611,8 @@ Partial Public Class frmPrincipal
 
         cad1(tamano) = """"
 
-        Label11.Text = New String(cad1)
-        carpetaTrabajoCustom = New String(cad1)
+        Label11.Text = New String(cad1, 0, tamano + 1)
+        carpetaTrabajoCustom = New String(cad1, 0, tamano + 1)
 
 
         System.IO.Directory.CreateDirectory(carpetaTrabajo)
@@ -1003,7 +1008,8 @@ Partial Public Class frmPrincipal
         If comando <> "" Then
             Try
 
-                Dim label As String = comando.Substring(comando.Length - 4, 3)
+                Dim archivo As String = comando.Trim().Trim(""""c)
+                Dim label As String = System.IO.Path.GetExtension(archivo).TrimStart("."c).ToLowerInvariant()
 
                 If label <> "hps" Then
 
@@ -1011,7 +1017,7 @@ Partial Public Class frmPrincipal
 
                 Else
 
-                    NombreArchivoACargar = comando.Substring(1, comando.Length - 2)
+                    NombreArchivoACargar = archivo
                     imagen_cargada = True
                     cargar_PanelPrincipal(0)
                 End If
