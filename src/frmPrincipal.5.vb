@@ -127,6 +127,7 @@ Partial Public Class frmPrincipal
             coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFondo).numerodepuntos = coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFondo).numerodepuntos - 1
             If coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFondo).numerodepuntos = 0 Then
                 coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFondo).esta = 0
+                Call quitarColorCargado(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFondo)
                 totalColoresImagenCargada = totalColoresImagenCargada - 1
             End If
         End If
@@ -140,6 +141,7 @@ Partial Public Class frmPrincipal
                 coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFigura).numerodepuntos = coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFigura).numerodepuntos - 1
                 If coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFigura).numerodepuntos = 0 Then
                     coloresImagenCargada(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFigura).esta = 0
+                    Call quitarColorCargado(PanelPrincipal(paramColumna, paramFila).cuadroColor.indiceColorFigura)
                     totalColoresImagenCargada = totalColoresImagenCargada - 1
                 End If
             End If
@@ -185,6 +187,24 @@ Partial Public Class frmPrincipal
 
         Call pinta_PanelPrincipal()
 
+    End Sub
+
+    ''' <summary>
+    ''' Removes indiceColor from the first totalColoresImagenCargada entries of colorCargado,
+    ''' moving the later entries down one place. The caller then lowers the total.
+    ''' </summary>
+    Private Sub quitarColorCargado(indiceColor As Integer)
+        Dim posicion As Integer = -1
+        For i As Integer = 0 To totalColoresImagenCargada - 1
+            If colorCargado(i) = indiceColor Then
+                posicion = i
+                Exit For
+            End If
+        Next
+        If posicion < 0 Then Exit Sub
+        For j As Integer = posicion To totalColoresImagenCargada - 2
+            colorCargado(j) = colorCargado(j + 1)
+        Next
     End Sub
 
     Private Sub pintarNumerosEnCuadrantes()
