@@ -59,6 +59,7 @@ Partial Public Class frmPrincipal
             End If
 
             Glienzo.FillRectangle(brusha, px, py, pdimensionA, pdimensionA)
+            brusha.Dispose()
 
             '2.a- Dibujamos la equis negra si está resaltado
             If PanelPrincipal(columna, fila).resaltar = True Then '' una cruz negra
@@ -273,6 +274,7 @@ Partial Public Class frmPrincipal
                         Glienzo.FillRectangle(brusha, px, py + pdimensionA - 3, pdimensionA, 3)
 
                 End Select
+                brusha.Dispose()
 
             End If  '<--- Fin de dibujado de figura 
         End If
@@ -283,6 +285,7 @@ Partial Public Class frmPrincipal
 
             '----------Calculamos el tamaño del simbolo-------------------------
             If tamanoSimbolo = 0 Then tamanoSimbolo = 4
+            Dim fuenteSimbolo As New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1)
 
             ' Creamos un pincel para borrar el símbolo anterior 
             brushb = New SolidBrush(Color.Beige)
@@ -303,19 +306,20 @@ Partial Public Class frmPrincipal
                 End If
 
             End If
+            brushb.Dispose()
 
             ' When figure and background share a colour, only the background code is written, at a
             ' quarter of the height. Otherwise the background code goes at the top and the figure
             ' code at half height.
             If pColorFigura = pColorFondo Then
 
-                Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), pcolor_rejilla_F1, px + 2, CSng(py + pdimensionA / 4))
+                Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, fuenteSimbolo, pcolor_rejilla_F1, px + 2, CSng(py + pdimensionA / 4))
 
             Else
                 If PanelPrincipal(columna, fila).resaltar = True Then
                     ' Comprobamos si en el cuadro figura y fondo tienen el mismo  color
                     If PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo = PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFigura Then
-                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), pcolor_rejilla_F1, px + 2, CSng(py + pdimensionA / 4))
+                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, fuenteSimbolo, pcolor_rejilla_F1, px + 2, CSng(py + pdimensionA / 4))
                     Else
 
                         ' The figure code is black on light figure colours, using the same red and
@@ -326,8 +330,8 @@ Partial Public Class frmPrincipal
                             brushep = Brushes.OrangeRed
                         End If
 
-                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), pcolor_rejilla_F1, px + 1, py)
-                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFigura, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), brushep, px + 1, CSng(py + pdimensionA / 2 - 1))
+                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, fuenteSimbolo, pcolor_rejilla_F1, px + 1, py)
+                        Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFigura, fuenteSimbolo, brushep, px + 1, CSng(py + pdimensionA / 2 - 1))
                     End If
                 Else
                     If (PanelPrincipal(columna, fila).cuadroColor.colorFiguraR > 150 And PanelPrincipal(columna, fila).cuadroColor.colorFiguraG > 150) Then
@@ -335,10 +339,11 @@ Partial Public Class frmPrincipal
                     Else
                         brushep = Brushes.OrangeRed
                     End If
-                    Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), pcolor_rejilla_F1, px + 1, py)
-                    Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFigura, New Font("Lucida Sans", tamanoSimbolo, FontStyle.Regular, GraphicsUnit.Point, 1), brushep, px + 1, CSng(py + pdimensionA / 2 - 1))
+                    Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFondo, fuenteSimbolo, pcolor_rejilla_F1, px + 1, py)
+                    Glienzo.DrawString(PanelPrincipal(columna, fila).cuadroColor.codigoPANDAFigura, fuenteSimbolo, brushep, px + 1, CSng(py + pdimensionA / 2 - 1))
                 End If
             End If
+            fuenteSimbolo.Dispose()
         End If
 
 
@@ -361,7 +366,9 @@ Partial Public Class frmPrincipal
 
             pinta_relleno_de_cuadro(dimensionX, dimensionY, pcolor_de_figura, pcolor_de_fondo)
 
+            Dim imagenAnterior As Image = lienzo.Image
             lienzo.Image = CType(Blienzo.Clone(), Image)
+            If imagenAnterior IsNot Nothing AndAlso imagenAnterior IsNot Blienzo Then imagenAnterior.Dispose()
 
         End If
 
@@ -460,6 +467,7 @@ Partial Public Class frmPrincipal
             Glienzo.DrawLine(dp, diferencia * (x - PCvisibleX) + margenX, 0 + margenY, diferencia * (x - PCvisibleX) + margenX, ((TCvisiblesY + iniX) * diferencia) + margenY)
 
         Next
+        dp.Dispose()
 
     End Sub
 
