@@ -32,21 +32,20 @@ Partial Public Class frmPrincipal
             'Rectángulo
             Case 1
                 ' maxX and minY come from the start point, minX and maxY from the end point. Both
-                ' loops count upward, so cells are painted only when the end point is at or right
-                ' of, and at or below, the start.
+                ' loops step from the start toward the end point, so any drag direction is
+                ' painted.
                 maxX = CInt(PCvisibleX + (iniX - margenX) / diferencia + 0.5) - 1
                 minX = CInt(PCvisibleX + (finX - margenX) / diferencia + 0.5) - 1
                 minY = CInt(PCvisibleY + (iniY - margenY) / diferencia + 0.5) - 1
                 maxY = CInt(PCvisibleY + (finY - margenY) / diferencia + 0.5) - 1
 
-                ' Only the lower bound is tested here. A start or end that maps to cell 0 or a
-                ' negative cell cancels the whole shape.
-                If ((maxX > 0) And (minX > 0) And (maxY > 0) And (minY > 0)) Then
+                ' A start or end that maps outside the grid cancels the whole shape.
+                If ((maxX > 0) And (minX > 0) And (maxY > 0) And (minY > 0) And maxX <= numero_cuadrosX And minX <= numero_cuadrosX And maxY <= numero_cuadrosY And minY <= numero_cuadrosY) Then
                     ' The top row (minY) and bottom row (maxY) are painted across X. The loop over
                     ' Y then paints the left (maxX) and right (minX) columns. Corner cells are
                     ' visited by both loops, so anotarActualizacionColor runs twice for each of
                     ' them.
-                    For XX = maxX To minX
+                    For XX = maxX To minX Step If(minX < maxX, -1, 1)
                         ' Vértice superior izquierdo
                         anotarActualizacionColor(ColorSeleccionado.indiceColor, XX, minY, tipo_figura_seleccionada)
                         PanelPrincipal(XX, minY).tipo_figura = tipo_figura_seleccionada
@@ -118,7 +117,7 @@ Partial Public Class frmPrincipal
 
                     Next XX
 
-                    For YY = minY To maxY
+                    For YY = minY To maxY Step If(maxY < minY, -1, 1)
                         ' Vértice superior izquierdo
                         anotarActualizacionColor(ColorSeleccionado.indiceColor, maxX, YY, tipo_figura_seleccionada)
                         PanelPrincipal(maxX, YY).tipo_figura = tipo_figura_seleccionada
@@ -193,11 +192,11 @@ Partial Public Class frmPrincipal
                 minY = CInt(PCvisibleY + (iniY - margenY) / diferencia + 0.5) - 1
                 maxY = CInt(PCvisibleY + (finY - margenY) / diferencia + 0.5) - 1
 
-                If ((maxX > 0) And (maxX > 0) And (maxY > 0) And (minY > 0)) Then
+                If ((maxX > 0) And (minX > 0) And (maxY > 0) And (minY > 0) And maxX <= numero_cuadrosX And minX <= numero_cuadrosX And maxY <= numero_cuadrosY And minY <= numero_cuadrosY) Then
                     ' Every cell in the box gets the same writes that the outline case makes on
                     ' the border.
-                    For XX = maxX To minX
-                        For YY = minY To maxY
+                    For XX = maxX To minX Step If(minX < maxX, -1, 1)
+                        For YY = minY To maxY Step If(maxY < minY, -1, 1)
                             anotarActualizacionColor(ColorSeleccionado.indiceColor, XX, YY, tipo_figura_seleccionada)
                             PanelPrincipal(XX, YY).tipo_figura = tipo_figura_seleccionada
                             PanelPrincipal(XX, YY).cuadroColor.colorFiguraR = ColorSeleccionado.R
@@ -252,8 +251,8 @@ Partial Public Class frmPrincipal
 
                     Dim alfa As Integer
 
-                    centroX = iniX + Math.Abs(iniX - finX) / 2
-                    centroY = iniY + Math.Abs(iniY - finY) / 2
+                    centroX = (iniX + finX) / 2
+                    centroY = (iniY + finY) / 2
 
                     radiox = CInt((Math.Abs(((iniX - finX)) / 2)))
                     radioy = CInt((Math.Abs(((iniY - finY)) / 2)))
@@ -264,6 +263,7 @@ Partial Public Class frmPrincipal
                         ' calcula_cuadro_activo sets columna and fila for each of the 361 points,
                         ' and the writes below use them.
                         calcula_cuadro_activo(newX, newY)
+                        If fila < 1 Or fila > numero_cuadrosY Or columna < 1 Or columna > numero_cuadrosX Then Continue For
 
                         PanelPrincipal(columna, fila).tipo_figura = tipo_figura_seleccionada
                         PanelPrincipal(columna, fila).cuadroColor.colorFiguraR = ColorSeleccionado.R
@@ -321,11 +321,11 @@ Partial Public Class frmPrincipal
                 If (fila > 0 And columna > 0) Then
 
                     ' Direction by quadrant of the end point relative to the start: 1 up-right, 2
-                    ' up-left, 3 down-left, 4 down-right. When finX equals iniX or finY equals
-                    ' iniY, direction 4 is used.
-                    If finX > iniX And finY < iniY Then
+                    ' up-left, 3 down-left, 4 down-right. A straight upward drag uses direction 1,
+                    ' a straight leftward drag direction 2, other straight drags direction 4.
+                    If finX >= iniX And finY < iniY Then
                         direccion = 1
-                    ElseIf finX < iniX And finY < iniY Then
+                    ElseIf finX < iniX And finY <= iniY Then
                         direccion = 2
                     ElseIf finX < iniX And finY > iniY Then
                         direccion = 3
@@ -337,7 +337,7 @@ Partial Public Class frmPrincipal
                     diferenciaY = Math.Abs(iniY - finY)
 
                     ' Cell counts are rounded with CInt, so a drag shorter than half a cell on
-                    ' both axes gives pasos 0 and paints nothing.
+                    ' both axes gives pasos 0 and paints only the start cell.
                     desplazamientoX = CInt(diferenciaX / diferencia)
                     desplazamientoY = CInt(diferenciaY / diferencia)
 
@@ -370,10 +370,10 @@ Partial Public Class frmPrincipal
                         saltoY = diferencia
                     End If
 
-                    ' Points are taken at iteraciones 0 to pasos - 1, always measured from the
-                    ' original start. In the example that gives (100,100), (120,113) and
-                    ' (140,126), so the cell under the end point itself is not reached.
-                    For iteracion = 0 To pasos - 1
+                    ' Points are taken at iteraciones 0 to pasos, always measured from the
+                    ' original start. In the example that gives (100,100), (120,113), (140,126)
+                    ' and (160,139), so the cell under the end point is reached.
+                    For iteracion = 0 To pasos
                         tempiniY = iniY
                         tempiniX = iniX
 
@@ -395,6 +395,7 @@ Partial Public Class frmPrincipal
                         ' This sets columna and fila for the point, which the writes below then
                         ' use.
                         calcula_cuadro_activo(tempiniX, tempiniY)
+                        If fila < 1 Or fila > numero_cuadrosY Or columna < 1 Or columna > numero_cuadrosX Then Continue For
 
                         anotarActualizacionColor(ColorSeleccionado.indiceColor, columna, fila, tipo_figura_seleccionada)
                         PanelPrincipal(columna, fila).tipo_figura = tipo_figura_seleccionada
