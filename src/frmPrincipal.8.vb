@@ -122,7 +122,10 @@ Partial Public Class frmPrincipal
         End If
 
         ' lienzo receives a copy, so later drawing on Blienzo does not show until the next call.
+        Dim imagenAnterior As Image = lienzo.Image
         lienzo.Image = Blienzo.Clone
+        If imagenAnterior IsNot Nothing AndAlso imagenAnterior IsNot Blienzo Then imagenAnterior.Dispose()
+        lapiz.Dispose()
 
 
     End Sub
@@ -528,7 +531,13 @@ Partial Public Class frmPrincipal
         frmPaleta.ShowDialog()
         frmPaleta.Dispose()
 
-        PanelPrincipal(columna, fila).cuadroColor.codigoDMCFondo = colorSustitutoINDICE
+        If colorSustitutoINDICE = -1 Then
+            colorSustituir = -1
+            Exit Sub
+        End If
+
+        PanelPrincipal(columna, fila).cuadroColor.codigoDMCFondo = colorDMC(colorSustitutoINDICE).codigoDMC
+        PanelPrincipal(columna, fila).cuadroColor.indiceColorFondo = colorDMC(colorSustitutoINDICE).indiceColor
 
         PanelPrincipal(columna, fila).cuadroColor.colorFondoR = colorDMC(colorSustitutoINDICE).R
         PanelPrincipal(columna, fila).cuadroColor.colorFondoG = colorDMC(colorSustitutoINDICE).G
