@@ -389,6 +389,7 @@ Partial Public Class frmPrincipal
         ' x comes from the column and margenY, y from the row and margenX. For example, columna 3,
         ' diferencia 10 and margenY 5 give x = 35.
         Gbuffer.FillRectangle(brocha, (columna * diferencia) + margenY, (fila * diferencia) + margenX, diferencia, diferencia)
+        brocha.Dispose()
 
     End Sub
 
@@ -548,6 +549,7 @@ Partial Public Class frmPrincipal
 
         seleccionadaFigura = True
         tipo_figura_seleccionada = 6
+        boolDibujarUnCuadro = 0 'Indica que se va a dibujar a mano alzada
 
         guardar_estado_actual_PanelPrincipal()
     End Sub
