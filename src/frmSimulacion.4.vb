@@ -3,8 +3,6 @@ Partial Public Class frmSimulacion
 
 
     Public Sub pinta_PanelPrincipalSimulacion()
-        ' inicializa el grueso de la línea
-        Dim pen1 As New Pen(Color.Black, 1)
         ' Squares are visited for x and y from 1, so simulacion must hold at least 16 *
         ' numero_cuadrosX * numero_cuadrosY rows. If either count is 0, nothing is painted.
         For x As Integer = 1 To numero_cuadrosX
@@ -33,54 +31,70 @@ Private Sub pinta_relleno_de_cuadroSimulacion(ByVal x As Integer, ByVal y As Int
         ' 0, 1 and 2 are red, green and blue. FromArgb throws if any of them falls outside 0-255.
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas, 0), simulacion(variableParaCuentas, 1), simulacion(variableParaCuentas, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1, aY1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*1
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 1, 0), simulacion(variableParaCuentas + 1, 1), simulacion(variableParaCuentas + 1, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 1, aY1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*2
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 2, 0), simulacion(variableParaCuentas + 2, 1), simulacion(variableParaCuentas + 2, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 2, aY1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*3
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 3, 0), simulacion(variableParaCuentas + 3, 1), simulacion(variableParaCuentas + 3, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 3, aY1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         '======================
         ' 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*1    
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 4, 0), simulacion(variableParaCuentas + 4, 1), simulacion(variableParaCuentas + 4, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1, aY1 + diferenciaSimulacion * 1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*1 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*1   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 5, 0), simulacion(variableParaCuentas + 5, 1), simulacion(variableParaCuentas + 5, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 1, aY1 + diferenciaSimulacion * 1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*2 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*1   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 6, 0), simulacion(variableParaCuentas + 6, 1), simulacion(variableParaCuentas + 6, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 2, aY1 + diferenciaSimulacion * 1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*3 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*1   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 7, 0), simulacion(variableParaCuentas + 7, 1), simulacion(variableParaCuentas + 7, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 3, aY1 + diferenciaSimulacion * 1, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         '======================
         ' 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*2    
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 8, 0), simulacion(variableParaCuentas + 8, 1), simulacion(variableParaCuentas + 8, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1, aY1 + diferenciaSimulacion * 2, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*1 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*2   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 9, 0), simulacion(variableParaCuentas + 9, 1), simulacion(variableParaCuentas + 9, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 1, aY1 + diferenciaSimulacion * 2, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*2 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*2   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 10, 0), simulacion(variableParaCuentas + 10, 1), simulacion(variableParaCuentas + 10, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 2, aY1 + diferenciaSimulacion * 2, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*3 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*2   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 11, 0), simulacion(variableParaCuentas + 11, 1), simulacion(variableParaCuentas + 11, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 3, aY1 + diferenciaSimulacion * 2, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         '======================
         ' 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*3    
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 12, 0), simulacion(variableParaCuentas + 12, 1), simulacion(variableParaCuentas + 12, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1, aY1 + diferenciaSimulacion * 3, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*1 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*3   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 13, 0), simulacion(variableParaCuentas + 13, 1), simulacion(variableParaCuentas + 13, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 1, aY1 + diferenciaSimulacion * 3, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*2 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*3   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 14, 0), simulacion(variableParaCuentas + 14, 1), simulacion(variableParaCuentas + 14, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 2, aY1 + diferenciaSimulacion * 3, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
         ' 4*diferenciaSimulacion*(x-1)+margenXSimulacion+diferenciaSimulacion*3 , 4*diferenciaSimulacion*(y-1)+margenYSimulacion+diferenciaSimulacion*3   
         brush1 = New SolidBrush(Color.FromArgb(simulacion(variableParaCuentas + 15, 0), simulacion(variableParaCuentas + 15, 1), simulacion(variableParaCuentas + 15, 2)))
         GlienzoSimulacion.FillRectangle(brush1, aX1 + diferenciaSimulacion * 3, aY1 + diferenciaSimulacion * 3, diferenciaSimulacion, diferenciaSimulacion)
+        brush1.Dispose()
     End Sub
 
 
@@ -122,6 +136,8 @@ Private Sub pinta_relleno_de_cuadroSimulacion(ByVal x As Integer, ByVal y As Int
             End With
         Catch exception As Exception
             MsgBox(exception.Message, MsgBoxStyle.Exclamation, Me.Text)
+        Finally
+            objetoGuardar.Dispose()
         End Try
     End Sub
 
