@@ -480,9 +480,11 @@ Partial Class frmSimulacion
         ' This stretches the bitmap, which has one pixel per simulation cell, up to the 400-pixel
         ' working size.
         grafico.DrawImage(BlienzoSimulacion, recbitmap2)
+        grafico.Dispose()
 
         'Al lienzo real, redimensionarlo a las proporciones de trabajo
         lienzoSimulacion.Image = bitmap2.Clone
+        bitmap2.Dispose()
 
         Me.Cursor = Cursors.Default
 
