@@ -24,10 +24,10 @@ Partial Public Class frmPrincipal
                     Try
                         Dim subcadena As String
                         NombreArchivoACargar = .FileName
-                        ' Only the last three characters are compared, and exactly, so the name
-                        ' must end in lowercase hps to pass.
+                        ' Only the last three characters are compared, ignoring case, as the
+                        ' order file's extension is.
                         subcadena = .FileName.Substring(.FileName.Length - 3, 3)
-                        If subcadena <> "hps" Then
+                        If Not String.Equals(subcadena, "hps", StringComparison.OrdinalIgnoreCase) Then
                             MsgBox(frm0Etiquetas(79), MsgBoxStyle.Exclamation, frm0Etiquetas(80))
                             Exit Sub
                         End If
