@@ -228,6 +228,13 @@ Public Class PruebasEditor
         Pulsar(5, 7)
         Assert.Equal(Coral, ColorSeleccionado.indiceColor)
         Assert.Equal("351", v.Label10.Text)
+
+        ' el color que deja de usarse sale de la lista de colores del bordado
+        ColorDeTrabajo(AzulReal)
+        Pulsar(5, 7)
+        Pulsar(6, 7)
+        Assert.Equal({Blanco, AzulReal}, {colorCargado(0), colorCargado(1)})
+        Assert.Equal(2, totalColoresImagenCargada)
     End Sub
 
     <Fact>
@@ -254,6 +261,23 @@ Public Class PruebasEditor
         Assert.Equal(Blanco, ColorFondo(25, 25))
         ' tras soltar, un clic vuelve a pintar un solo punto
         Assert.Equal(0, Campo(v, "dibujarFigura"))
+
+        ' hacia arriba y a la izquierda también se pinta, y la línea llega a la celda donde se suelta
+        Clic(v, "btnDibujaCuadro_Click")
+        Arrastrar(38, 16, 34, 12)
+        Assert.Equal({Coral, Coral, Blanco}, {ColorFondo(34, 12), ColorFondo(38, 16), ColorFondo(36, 14)})
+        Clic(v, "btnLinea_Click")
+        Arrastrar(36, 38, 36, 33)
+        Assert.Equal({Coral, Coral, Blanco}, {ColorFondo(36, 33), ColorFondo(36, 38), ColorFondo(36, 39)})
+        ' soltar fuera de la rejilla no sale de ella
+        Clic(v, "btnLinea_Click")
+        Arrastrar(37, 8, 44, 8)
+        Assert.Equal({Coral, Coral}, {ColorFondo(37, 8), ColorFondo(40, 8)})
+        Clic(v, "btnDibujaInteriorCuadro_Click")
+        Arrastrar(38, 2, 44, 4)
+        Clic(v, "btncirculo_Click")
+        Arrastrar(34, 22, 44, 30)
+        Assert.True(Pintadas(33, 21, 40, 31) > 0)
     End Sub
 
     <Fact>
@@ -588,13 +612,21 @@ Public Class PruebasEditor
         NuevoLienzo(20, 20)
         Pulsar(1, 1)
         Dim aviso As String = Nothing
+        Dim guardadoBajoElMinimo As Integer = -1
         CuandoSeAbra("frmNumeroColoresMaximo", Sub(f)
-                                                   CType(f, frmNumeroColoresMaximo).txtNumeroMaximo.Text = "2"
+                                                   Dim n As frmNumeroColoresMaximo = CType(f, frmNumeroColoresMaximo)
+                                                   ' por debajo del mínimo, Continuar no guarda nada
+                                                   n.txtNumeroMaximo.Text = "1"
+                                                   Invocar(n, "txtNumeroMaximo_Validating", n.txtNumeroMaximo, New CancelEventArgs())
+                                                   Clic(f, "btnContinuar_Click")
+                                                   guardadoBajoElMinimo = MAX_COLORES_GRAFICO
+                                                   n.txtNumeroMaximo.Text = "2"
                                                    Clic(f, "btnContinuar_Click")
                                                End Sub)
         Try
             If Not LIMITAR_NUMERO_COLORES Then v.Menu1Opcion86.PerformClick()
             v.Menu1Opcion85.PerformClick()
+            Assert.Equal(maximo, guardadoBajoElMinimo)
             Assert.Equal(2, MAX_COLORES_GRAFICO)
             Assert.Equal(v.Encriptar("2"), File.ReadAllLines(Path.Combine(CarpetaConfiguracion(), "hps.ini"))(2))
             Assert.Equal("2 (Max.2)", v.txtNumeroColores.Text)
@@ -891,6 +923,8 @@ Public Class PruebasEditor
         End Try
         Assert.False(manipulador)
         Assert.Equal({20, 20}, {numero_cuadrosX, numero_cuadrosY})
+        ' tras cancelar, el lienzo se puede seguir pintando
+        Assert.True(v.lienzo.Enabled)
     End Sub
 
     <Fact>
