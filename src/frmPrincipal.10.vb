@@ -644,7 +644,7 @@ Partial Public Class frmPrincipal
     Public Sub contarColores()
 
         Dim i As Integer
-        Dim CoLoRaCtUaL, c, f As Integer
+        Dim colorActual, c, f As Integer
         Dim contador As Integer
         For i = 0 To NUMERO_COLORES - 1
             ' The reset has to run before the scan, because a leftover esta flag would stop a
@@ -658,33 +658,33 @@ Partial Public Class frmPrincipal
             For f = 1 To numero_cuadrosY
 
 
-                CoLoRaCtUaL = PanelPrincipal(c, f).cuadroColor.indiceColorFigura
+                colorActual = PanelPrincipal(c, f).cuadroColor.indiceColorFigura
 
                 If PanelPrincipal(c, f).tipo_figura <> 8 Then
-                If coloresImagenCargada(CoLoRaCtUaL).esta = 0 Then
+                If coloresImagenCargada(colorActual).esta = 0 Then
 
                     ' colorCargado receives distinct indices in order of first appearance,
                     ' scanning column by column, so contador can never exceed NUMERO_COLORES.
-                    colorCargado(contador) = CoLoRaCtUaL
-                    coloresImagenCargada(CoLoRaCtUaL).esta = 1
-                    coloresImagenCargada(CoLoRaCtUaL).numerodepuntos = coloresImagenCargada(CoLoRaCtUaL).numerodepuntos + 1
+                    colorCargado(contador) = colorActual
+                    coloresImagenCargada(colorActual).esta = 1
+                    coloresImagenCargada(colorActual).numerodepuntos = coloresImagenCargada(colorActual).numerodepuntos + 1
                     contador = contador + 1
                 Else
-                    coloresImagenCargada(CoLoRaCtUaL).numerodepuntos = coloresImagenCargada(CoLoRaCtUaL).numerodepuntos + 1
+                    coloresImagenCargada(colorActual).numerodepuntos = coloresImagenCargada(colorActual).numerodepuntos + 1
 
                 End If
                 End If
 
-                CoLoRaCtUaL = PanelPrincipal(c, f).cuadroColor.indiceColorFondo
+                colorActual = PanelPrincipal(c, f).cuadroColor.indiceColorFondo
 
-                If coloresImagenCargada(CoLoRaCtUaL).esta = 0 Then
+                If coloresImagenCargada(colorActual).esta = 0 Then
 
-                    colorCargado(contador) = CoLoRaCtUaL
-                    coloresImagenCargada(CoLoRaCtUaL).esta = 1
-                    coloresImagenCargada(CoLoRaCtUaL).numerodepuntos = coloresImagenCargada(CoLoRaCtUaL).numerodepuntos + 1
+                    colorCargado(contador) = colorActual
+                    coloresImagenCargada(colorActual).esta = 1
+                    coloresImagenCargada(colorActual).numerodepuntos = coloresImagenCargada(colorActual).numerodepuntos + 1
                     contador = contador + 1
                 Else
-                    coloresImagenCargada(CoLoRaCtUaL).numerodepuntos = coloresImagenCargada(CoLoRaCtUaL).numerodepuntos + 1
+                    coloresImagenCargada(colorActual).numerodepuntos = coloresImagenCargada(colorActual).numerodepuntos + 1
 
                 End If
             Next
