@@ -415,7 +415,7 @@ Partial Public Class frmPrincipal
     ''' Previews the new point count and applies it to the main pattern only on confirmation.
     ''' Disposing the default form instances makes the next use start from a new form.
     ''' </summary>
-    Private Sub AjustarElNъmeroDePuntosToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu4Opcion1.Click
+    Private Sub AjustarElNúmeroDePuntosToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu4Opcion1.Click
 
         Dim i, j As Integer
 

@@ -3,7 +3,7 @@ Imports System.Management
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub AjustarElNъmeroDeColoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu4Opcion2.Click
+    Private Sub AjustarElNúmeroDeColoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu4Opcion2.Click
         ' The current count is kept so it can be restored if the user rejects the adjustment.
         totalColoresImagenCargadaCopia = totalColoresImagenCargada
         frmAjustarColoresBordado.ShowDialog()
@@ -156,7 +156,7 @@ Partial Public Class frmPrincipal
         Call pinta_PanelPrincipal()
     End Sub
 
-    Private Sub MostrarSнmbolosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion42.Click
+    Private Sub MostrarSímbolosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion42.Click
         Menu5Opcion41.Checked = False
         Menu5Opcion42.Checked = True
         Menu5Opcion43.Checked = False
@@ -166,7 +166,7 @@ Partial Public Class frmPrincipal
         Call pinta_PanelPrincipal()
     End Sub
 
-    Private Sub MostrarSнmbolosYColoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion43.Click
+    Private Sub MostrarSímbolosYColoresToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion43.Click
         Menu5Opcion41.Checked = False
         Menu5Opcion42.Checked = False
         Menu5Opcion43.Checked = True
@@ -196,7 +196,7 @@ Partial Public Class frmPrincipal
         pinta_PanelPrincipal()
     End Sub
 
-    Private Sub ZoomMнnimoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion6.Click
+    Private Sub ZoomMínimoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu5Opcion6.Click
         ' At 1 pixel per cell, symbols cannot be drawn, so this forces the colour-only view, turns
         ' every grid option off, and disables undo and redo.
         diferencia = 1
