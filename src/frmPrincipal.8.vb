@@ -565,7 +565,7 @@ Partial Public Class frmPrincipal
     ''' background colour in either half, so pinta_PanelPrincipal fills only those. Turning it off
     ''' is left to the click handler of btnTodosColores.
     ''' </summary>
-    Private Sub probando()
+    Private Sub unificarColores()
 
         Dim i, j As Integer
 

@@ -11,7 +11,7 @@ Partial Public Class frmPrincipal
 
     'Procedimiento que se lanza en el menú con "Botón derecho/Resaltar colores similares"
 
-    Private Sub probando1()
+    Private Sub resaltarColoresSimilares()
 
         ' Toggles marking every cell that uses the figure color of the clicked cell (columna,
         ' fila). A cell counts if its background or its figure index matches, so a background fill
@@ -82,8 +82,8 @@ Partial Public Class frmPrincipal
         'Se indica que el color es el que se ha seleccionado en la paleta del panel de trabajo
         '
         If colorAResaltar = -1 Then
-            ' This takes the background index of the clicked cell, unlike probando1, which takes
-            ' the figure index.
+            ' This takes the background index of the clicked cell, unlike
+            ' resaltarColoresSimilares, which takes the figure index.
             colorAResaltar = PanelPrincipal(columna, fila).cuadroColor.indiceColorFondo
         Else
             colorAResaltar = -1
@@ -157,7 +157,7 @@ Partial Public Class frmPrincipal
 
             AddHandler MenuSuprimirTodosLosColores.Click, AddressOf Me.SustituirColorMuchasCeldas
             AddHandler MenuCargarColoresImagen.Click, AddressOf Me.PaletaDeColoresDeLaIMAGENCARGADAToolStripMenuItem_Click
-            AddHandler MenuUnificarColores.Click, AddressOf Me.probando
+            AddHandler MenuUnificarColores.Click, AddressOf Me.unificarColores
             AddHandler MenuDestacarColores.Click, AddressOf Me.resaltarPuntosDeUnColor
 
             buttonMenu.MenuItems.Add(MenuSuprimirTodosLosColores)
