@@ -83,7 +83,7 @@ Public Class frmAjustarPuntosBordado
 
     ''' <summary>
     ''' Alto que corresponde a un ancho manteniendo las proporciones del bordado actual. Es la
-    ''' misma regla de tres que AjustarEnPuntos (frmPrincipal.17.vb) aplica con mantenerProporciones
+    ''' misma regla de tres que AjustarEnPuntos (frmPrincipal.Ajustes.vb) aplica con mantenerProporciones
     ''' = 1, para que los dos den el mismo alto.
     ''' </summary>
     Friend Function CalcularAltoProporcional(ByVal ancho As Integer) As Integer

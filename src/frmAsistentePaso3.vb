@@ -3,7 +3,7 @@ Imports System.Resources
 ''' Último paso del asistente, cuando el pedido y su copia al cliente se han enviado: da las
 ''' gracias, muestra el importe (precioTotalPedido) y, si se paga por transferencia bancaria
 ''' (datosFormaPago "3"), la cuenta de la tienda (numeroCuenta, iban, swiftCode de Form1_Load).
-''' Al cerrarlo el bucle del asistente (frmPrincipal.4.vb) termina el programa.
+''' Al cerrarlo el bucle del asistente (frmPrincipal.Arranque.vb) termina el programa.
 ''' </summary>
 Public Class frmAsistentePaso3
 

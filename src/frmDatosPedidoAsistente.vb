@@ -3,7 +3,7 @@ Imports System.Resources
 ''' Datos del pedido del asistente: envío, zona, forma de pago y tela. Deja lo que lee
 ''' frmResumenPedidoAsistente (datosEnvio*, datosZona, datosFormaPago, lineaPedidoAsistente,
 ''' numeroLineasPedidoAsistente y precioTotalPedido) y devuelve en parametro2Formulario lo que hace
-''' el bucle del asistente (frmPrincipal.4.vb): 1 Siguiente (al resumen), 2 Anterior (vuelve a la
+''' el bucle del asistente (frmPrincipal.Arranque.vb): 1 Siguiente (al resumen), 2 Anterior (vuelve a la
 ''' simulación, el caso "ocultar datos" del bucle) y 4 al cerrar la ventana (el bucle termina el
 ''' asistente). El 3 (volver a mostrar este formulario) no lo devuelve ningún control.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Resources
 
 ''' <summary>
 ''' Cambia las tolerancias por canal (ajusteRojo, ajusteVerde, ajusteAzul) con las que
-''' esta_colorANT (frmPrincipal.10.vb) busca el color del catálogo, vuelve a buscar con ellas el
+''' esta_colorANT (frmPrincipal.BotonesZoomYBarras.vb) busca el color del catálogo, vuelve a buscar con ellas el
 ''' color de cada punto del bordado y lo redibuja (Menu3Opcion3).
 ''' </summary>
 Public Class frmReajustarColoresDeImagen

@@ -2,7 +2,7 @@
 ''' Vista del bordado simulado al final del asistente. Es frmSimulacion (que al cargarse pinta la
 ''' simulación del gráfico) con dos botones: pedir el kit (parametro1Formulario = 1) o salir
 ''' (parametro1Formulario = 2). Cerrarlo de otra forma deja el -1 que pone el bucle del asistente
-''' (frmPrincipal.4.vb), que también termina. El bucle lo oculta y lo vuelve a mostrar sin
+''' (frmPrincipal.Arranque.vb), que también termina. El bucle lo oculta y lo vuelve a mostrar sin
 ''' descargarlo, así que la simulación se pinta una sola vez.
 ''' </summary>
 Public Class frmSimulacionAsistente

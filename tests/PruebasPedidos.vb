@@ -60,7 +60,7 @@ Public Class PruebasPedidos
     ' Ayudas del asistente: el paso 6 rellenado, el envío del paso 7 y los correos del sustituto
     ' ---------------------------------------------------------------------------------------------
 
-    ''' <summary>Un paso del asistente como lo muestra su bucle (frmPrincipal.4.vb): ShowDialog y
+    ''' <summary>Un paso del asistente como lo muestra su bucle (frmPrincipal.Arranque.vb): ShowDialog y
     ''' Dispose. Los botones de los pasos los ocultan (Me.Hide), lo que bajo Mono deja deshabilitada
     ''' la ventana principal: se habilita como hace el bucle al volver al editor.</summary>
     Private Sub Paso(ByVal paso As Form)
