@@ -49,13 +49,9 @@ case "$accion" in
     sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/echo "$((\1-\2-\3)) passed, $((\2+\3)) failed"/p' resultado.txt | bash
     ;;
   start)
-    # El programa espera el nombre del .hps entre comillas, como se lo pasa Windows ("%1"); el
-    # Command() de Mono sólo pone comillas a un argumento que lleva espacios.
+    # El programa recibe la ruta absoluta del .hps, con o sin comillas.
     archivo=()
-    if [ $# -gt 0 ]; then
-      a=$(cd "$llamada" && realpath -- "$1")
-      case "$a" in *" "*) archivo=("$a") ;; *) archivo=("\"$a\"") ;; esac
-    fi
+    if [ $# -gt 0 ]; then archivo=("$(cd "$llamada" && realpath -- "$1")"); fi
     # El programa llama a sus herramientas (cmd.exe, pdfs\convert.exe) desde su propia carpeta.
     cd src/bin/Release/net48
     con_pantalla mono BradaVio.exe "${archivo[@]}"
