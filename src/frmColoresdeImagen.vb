@@ -144,7 +144,6 @@ Partial Public Class frmColoresdeImagen
                 ArrayPicturesColoresImagenCargada(indice).pbColor.Left = 70 * (contX - 1) + 20
                 Dim bm As Bitmap = New Bitmap(175, 20)
                 Dim g As Graphics = Graphics.FromImage(bm)
-                Dim p As New Pen(ArrayPicturesColoresImagenCargada(indice).pbColor.BackColor, 1)
 
                 Dim b As Brush = New SolidBrush(Color.FromArgb(coloresImagenCargada(index).colorCargado.R, coloresImagenCargada(index).colorCargado.G, coloresImagenCargada(index).colorCargado.B))
 
@@ -172,7 +171,6 @@ Partial Public Class frmColoresdeImagen
                 sumaPuntos = sumaPuntos + coloresImagenCargada(index).numerodepuntos
                 ArrayPicturesColoresImagenCargada(indice).pbColor.Image = bm.Clone
                 g.Dispose()
-                p.Dispose()
                 b.Dispose()
                 bm.Dispose()
                 grupo.Controls.Add(ArrayPicturesColoresImagenCargada(indice).pbColor)
