@@ -412,7 +412,8 @@ Partial Public Class frmPrincipal
 
             ' When the view would run past the end, it is pinned to the last cells. For example,
             ' with 100 rows and 30 visible, a first row of 80 becomes 71 and the last row becomes
-            ' 100.
+            ' 100. A grid that fits on the canvas shows all its rows, from row 1.
+            If TCvisiblesY > numero_cuadrosY Then TCvisiblesY = numero_cuadrosY
             If PCvisibleY + TCvisiblesY >= numero_cuadrosY Then
                 UCvisibleY = numero_cuadrosY
                 PCvisibleY = numero_cuadrosY - TCvisiblesY + 1
@@ -429,6 +430,7 @@ Partial Public Class frmPrincipal
                 barraH.Value = 0
             End If
 
+            If TCvisiblesX > numero_cuadrosX Then TCvisiblesX = numero_cuadrosX
             If PCvisibleX + TCvisiblesX >= numero_cuadrosX Then
                 UCvisibleX = numero_cuadrosX
                 PCvisibleX = numero_cuadrosX - TCvisiblesX + 1

@@ -329,6 +329,14 @@ Public Class PruebasEditor
         Finally
             v.cbInspectorCeldas.Checked = False
         End Try
+
+        ' un bordado que cabe en el lienzo: mover las barras lo deja entero, desde la celda 1
+        NuevoLienzo(30, 30)
+        For Each barra As ScrollBar In {v.barraH, v.barraV}
+            barra.Value = barra.Maximum \ 2
+            Invocar(v, If(barra Is v.barraH, "barraH_Scroll", "barraV_Scroll"), barra, New ScrollEventArgs(ScrollEventType.LargeIncrement, barra.Value))
+        Next
+        Assert.Equal({1, 1, 30, 30}, {v.PCvisibleX, v.PCvisibleY, v.UCvisibleX, v.UCvisibleY})
     End Sub
 
     <Fact>
