@@ -51,6 +51,7 @@ Public Class impresion
     Sub cargarMiniImagenes(ByVal bandera As Integer) 'cargar las miniimágenes en la lista de picturebox
 
 
+        liberarMiniaturas()
         ListaMiniaturas.Controls.Clear() 'borrar todos los objetos que se encuentren cargados en la lista de miniaturas
 
         'creo un mapa de bits del tamaño de la miniimagen 
@@ -104,6 +105,19 @@ Public Class impresion
         ' The boxes were just recreated with a single border. This call puts the 3D border back on
         ' the selected page and redraws the preview for the current view.
         ratonpulsado(paginapulsada)
+    End Sub
+
+    ''' <summary>
+    ''' Frees the thumbnail boxes with their cloned images, and the auxiliary bitmap and its
+    ''' graphics, before the list is built again.
+    ''' </summary>
+    Private Sub liberarMiniaturas()
+        For Each caja As PictureBox In ListaMiniaturas.Controls.OfType(Of PictureBox)().ToArray()
+            If caja.Image IsNot Nothing Then caja.Image.Dispose()
+            caja.Dispose()
+        Next
+        If Gauxiliar IsNot Nothing Then Gauxiliar.Dispose()
+        If Bauxiliar IsNot Nothing Then Bauxiliar.Dispose()
     End Sub
 
     Private Sub impresion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -368,6 +382,7 @@ Public Class impresion
 
 
 
+        liberarMiniaturas()
         ListaMiniaturas.Controls.Clear() 'borrar todos los objetos que se encuentren cargados en la lista de miniaturas
 
 
@@ -1132,6 +1147,7 @@ Public Class impresion
         End If
 
 
+        liberarMiniaturas()
         ListaMiniaturas.Controls.Clear() 'borrar todos los objetos que se encuentren cargados en la lista de miniaturas
 
 

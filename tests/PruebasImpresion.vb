@@ -39,11 +39,20 @@ Public Class PruebasImpresion
         Dim miniaturas As Integer = -1
         Dim miniaturaGrafico As Bitmap = Nothing
         Dim vistaGrande As Bitmap = Nothing
+        Dim liberadas As New List(Of Boolean)
 
         AbrirVistaPrevia(Sub(f)
                              miniaturas = f.ListaMiniaturas.Controls.Count
-                             miniaturaGrafico = CType(f.ListaMiniaturas.Controls(2), PictureBox).Image
+                             miniaturaGrafico = CType(f.ListaMiniaturas.Controls(2), PictureBox).Image.Clone()
                              vistaGrande = f.imagenGrande.Image
+                             ' desplazar, la rueda y cambiar de vista rehacen las miniaturas y liberan las de antes
+                             For Each paso As Action In {Sub() Invocar(f, "barraV_Scroll", f.barraV, New ScrollEventArgs(ScrollEventType.SmallIncrement, 0)),
+                                                         Sub() Invocar(f, "impresion_MouseWheel", f, New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120)),
+                                                         Sub() f.RadioButton2.Checked = True}
+                                 Dim anterior As Control = f.ListaMiniaturas.Controls(0)
+                                 paso()
+                                 liberadas.Add(anterior.IsDisposed And f.ListaMiniaturas.Controls.Count = 3)
+                             Next
                          End Sub)
 
         ' portada, una página de colores y una del gráfico, cada una con su miniatura dibujada
@@ -51,6 +60,7 @@ Public Class PruebasImpresion
         Assert.Equal(3, miniaturas)
         Assert.True(TieneDibujo(miniaturaGrafico))
         Assert.True(TieneDibujo(vistaGrande))
+        Assert.Equal({True, True, True}, liberadas)
     End Sub
 
     <Fact>
