@@ -315,7 +315,7 @@ Partial Public Class frmPrincipal
         Dim smtp As New SmtpClient
         smtp.Host = "smtp.ono.com"
         smtp.Port = 25
-        smtp.EnableSsl = False
+        smtp.EnableSsl = True
         smtp.Credentials = New System.Net.NetworkCredential("usuario_smtp", "SMTP_PASSWORD_PLACEHOLDER")
         Try
             smtp.Send(correo)

@@ -209,6 +209,17 @@ Public Class PruebasPedidos
         Assert.Contains("EMail: ana@cliente.example", guardado)
         Assert.Equal({"Linea Detalle 0---> CODIGO PANDA: " & colorDMC(100).codigoPANDA & " Numero madejas: 2"},
                      guardado.Where(Function(l) l.StartsWith("Linea Detalle")))
+
+        ' el pedido guardado se envía por correo (Menu6Opcion4); el sustituto solo toma el usuario tras STARTTLS
+        Dim antes() As String = Correos()
+        Dim aviso As String = Nothing
+        CuandoSeAbra(Function(f) f IsNot v, Sub(f)
+                                                aviso = f.Text
+                                                f.Close()
+                                            End Sub)
+        Clic(v, "Menu6Opcion4_Click_1")
+        Assert.Equal(frm0Etiquetas(109), aviso)
+        Assert.Single(CorreosDe(antes, "EMail: ana@cliente.example"))
     End Sub
 
     <Fact>

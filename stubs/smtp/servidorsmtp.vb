@@ -2,7 +2,8 @@
 ' STARTTLS y usuario, smtp.ono.com:25), que no se pueden usar aquí. Escucha en 127.0.0.1 en los
 ' puertos indicados, habla el SMTP que usa System.Net.Mail.SmtpClient (EHLO/HELO, STARTTLS,
 ' AUTH LOGIN/PLAIN, MAIL, RCPT, DATA, RSET, NOOP, QUIT), acepta cualquier usuario y contraseña
-' y guarda cada mensaje tal como llega (con sus adjuntos MIME) en un archivo .eml.
+' (solo tras STARTTLS) y guarda cada mensaje tal como llega (con sus adjuntos MIME) en un
+' archivo .eml.
 ' Uso: servidorsmtp certificado.pfx carpeta puerto [puerto ...]
 
 Imports System.IO
@@ -89,7 +90,12 @@ Module ServidorSmtp
                             destinatarios.Clear()
                         End If
                     Case "AUTH"
-                        ' Cualquier usuario y contraseña valen: solo se leen las respuestas.
+                        ' Cualquier usuario y contraseña valen: solo se leen las respuestas. Como en
+                        ' los servidores de envío, la contraseña no se acepta sin STARTTLS (RFC 4954, 4).
+                        If Not cifrado Then
+                            Responder(flujo, "538 5.7.11 Se necesita STARTTLS antes de AUTH")
+                            Continue Do
+                        End If
                         Dim partes() As String = resto.Split(" "c)
                         Select Case partes(0).ToUpperInvariant()
                             Case "LOGIN"
