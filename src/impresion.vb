@@ -639,9 +639,9 @@ Public Class impresion
         Label1.Text = """" & carpetaTrabajo & """"
         'borramos las imágenes jpg de la carpeta de trabajo
         If System.IO.Directory.Exists(carpetaTrabajo) Then
-            ' Removes every .jpg in carpetaTrabajo, not only the ones written here. A file that
-            ' cannot be deleted is skipped, so the rest are still removed.
-            For Each archivoJpg As String In System.IO.Directory.GetFiles(carpetaTrabajo, "*.jpg")
+            ' Removes the page images written here, which are the ones converted above. A file
+            ' that cannot be deleted is skipped, so the rest are still removed.
+            For Each archivoJpg As String In System.IO.Directory.GetFiles(carpetaTrabajo, "archivo*.jpg")
                 Try
                     System.IO.File.Delete(archivoJpg)
                 Catch
@@ -766,7 +766,7 @@ Public Class impresion
         vectorcadena2(longitud2 + 2) = Convert.ToChar(34)
 
 
-        Label1.Text = New String(vectorcadena2)
+        Label1.Text = New String(vectorcadena2, 0, longitud2 + 3)
 
 
         longitud2 = 0
@@ -797,7 +797,7 @@ Public Class impresion
 
         vectorcadena3(longitud2) = Convert.ToChar(34)
 
-        Label2.Text = New String(vectorcadena3)
+        Label2.Text = New String(vectorcadena3, 0, longitud2 + 1)
 
 
         Dim comand2 As String

@@ -68,15 +68,20 @@ Public Class PruebasImpresion
         NuevoLienzo(50, 70)
         Pintar(1, 1)
         Dim ruta As String = RutaTemporal("grafico.pdf")
+        Dim foto As String = Path.Combine(carpetaTrabajo, "foto.jpg")
+        File.WriteAllBytes(foto, {1})
 
         EnCarpetaDelPrograma(Sub() AbrirVistaPrevia(Sub(f)
                                                         ResponderGuardarComo(ruta)
                                                         Clic(f, "Button4_Click")
                                                     End Sub))
 
-        ' portada + colores + 2 x 2 páginas del gráfico, y ninguna imagen de página se queda atrás
+        ' portada + colores + 2 x 2 páginas del gráfico, y ninguna imagen de página se queda atrás;
+        ' otra imagen de la carpeta de trabajo no se toca
         Assert.Equal(6, PaginasPDF(ruta))
         Assert.Empty(Directory.GetFiles(carpetaTrabajo, "archivo*.jpg"))
+        Assert.True(File.Exists(foto))
+        File.Delete(foto)
     End Sub
 
     <Fact>
