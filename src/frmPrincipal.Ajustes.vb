@@ -6,15 +6,17 @@ Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Recolours every cell whose background DMC code is coloraquitar. Setting tipo_figura to 8 is
-    ''' what makes VolcarPanelAjustesAlPanelPrincipal copy the new background back to the main
-    ''' panel.
+    ''' Recolours every cell whose background DMC code is coloraquitar with the catalogue entry
+    ''' colorsustituto, codes and index included. Setting tipo_figura to 8 is what makes
+    ''' VolcarPanelAjustesAlPanelPrincipal copy the new background back to the main panel.
     ''' </summary>
     Private Sub SustituirColorMuchasCeldasAjustandoColores(ByVal coloraquitar As Integer, ByVal colorsustituto As Integer)
         For y = 1 To numero_cuadrosY
             For x = 1 To numero_cuadrosX
                 If panelAuxiliarAjustes(x, y).cuadroColor.codigoDMCFondo = coloraquitar Then
-                    panelAuxiliarAjustes(x, y).cuadroColor.codigoDMCFondo = colorsustituto
+                    panelAuxiliarAjustes(x, y).cuadroColor.codigoDMCFondo = colorDMC(colorsustituto).codigoDMC
+                    panelAuxiliarAjustes(x, y).cuadroColor.codigoPANDAFondo = colorDMC(colorsustituto).codigoPANDA
+                    panelAuxiliarAjustes(x, y).cuadroColor.indiceColorFondo = colorsustituto
                     panelAuxiliarAjustes(x, y).cuadroColor.colorFondoR = colorDMC(colorsustituto).R
                     panelAuxiliarAjustes(x, y).cuadroColor.colorFondoG = colorDMC(colorsustituto).G
                     panelAuxiliarAjustes(x, y).cuadroColor.colorFondoB = colorDMC(colorsustituto).B
