@@ -1,9 +1,9 @@
-' Sustituto de los servidores de correo por los que envía el programa (smtp.gmail.com:587 con
-' STARTTLS y usuario, smtp.ono.com:25), que no se pueden usar aquí. Escucha en 127.0.0.1 en los
-' puertos indicados, habla el SMTP que usa System.Net.Mail.SmtpClient (EHLO/HELO, STARTTLS,
-' AUTH LOGIN/PLAIN, MAIL, RCPT, DATA, RSET, NOOP, QUIT), acepta cualquier usuario y contraseña
-' (solo tras STARTTLS) y guarda cada mensaje tal como llega (con sus adjuntos MIME) en un
-' archivo .eml.
+' Sustituto de los servidores de correo por los que envía el programa (smtp.gmail.com:587 y
+' smtp.ono.com:25, los dos con STARTTLS y usuario), que no se pueden usar aquí. Escucha en
+' 127.0.0.1 en los puertos indicados, habla el SMTP que usa System.Net.Mail.SmtpClient (EHLO/HELO,
+' STARTTLS, AUTH LOGIN/PLAIN, MAIL, RCPT, DATA, RSET, NOOP, QUIT), acepta cualquier usuario y
+' contraseña (solo tras STARTTLS) y guarda cada mensaje tal como llega (con sus adjuntos MIME) en
+' un archivo .eml.
 ' Uso: servidorsmtp certificado.pfx carpeta puerto [puerto ...]
 
 Imports System.IO
